@@ -31,9 +31,6 @@ Partial Public Class ThumbnailPanel
 
         tmrDelay.Interval = 200
 
-        ' This is the only font Font ever returns.
-        m_Font = New Font("Microsoft Sans Serif", 8, FontStyle.Regular, GraphicsUnit.Point)
-
 
     End Sub
 
@@ -102,7 +99,9 @@ Partial Public Class ThumbnailPanel
 
 #Region " Property Sub Override "
 
-    Private m_Font As Font
+    ' This is the only font Font ever returns. It is set here, not in the constructor, because
+    ' layout during InitializeComponent already reads Font.
+    Private m_Font As Font = New Font("Microsoft Sans Serif", 8, FontStyle.Regular, GraphicsUnit.Point)
     Private m_FontDummy As Font
 
     ''' <summary>Override the standard Font property. It serves as lable Font property.</summary>
@@ -209,6 +208,8 @@ Partial Public Class ThumbnailPanel
         PicBox = Nothing
 
         Thumb = New Thumbnail
+        ' The tile takes the panel's font before it is sized, so joining the panel does not rescale it.
+        Thumb.Font = Font
 
         Thumb.Top = Position_Vertical
         Thumb.Left = Position_Left
