@@ -381,7 +381,7 @@ Partial Module mdlFileAccess
             Try
                 ' Save with a path alone writes the bitmap in its own format. The extension in
                 ' bitmapName does not choose the format.
-                IMAGE.Save(UserProjectsFolder & "\Resources\Images\" & bitmapName)
+                IMAGE.Save(ImagePath(UserProjectsFolder & "\Resources\Images\" & bitmapName))
             Catch
             End Try
         End If

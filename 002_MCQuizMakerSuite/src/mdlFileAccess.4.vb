@@ -130,168 +130,168 @@ Partial Module mdlFileAccess
         ' Each image is written only when its file is missing, so a user's replacement with the
         ' same name is kept. A new bundled image needs its own check-and-save pair.
         If Not My.Computer.FileSystem.FileExists(UserProjectsFolder & "\Resources\Images\correct.gif") Then
-            My.Resources.correct.Save(UserProjectsFolder & "\Resources\Images\correct.gif")
+            My.Resources.correct.Save(ImagePath(UserProjectsFolder & "\Resources\Images\correct.gif"))
         End If
 
         If Not My.Computer.FileSystem.FileExists(UserProjectsFolder & "\Resources\Images\incorrect.gif") Then
-            My.Resources.incorrect.Save(UserProjectsFolder & "\Resources\Images\incorrect.gif")
+            My.Resources.incorrect.Save(ImagePath(UserProjectsFolder & "\Resources\Images\incorrect.gif"))
         End If
         If Not My.Computer.FileSystem.FileExists(UserProjectsFolder & "\Resources\Images\arrow1.gif") Then
-            My.Resources.arrow1.Save(UserProjectsFolder & "\Resources\Images\arrow1.gif")
+            My.Resources.arrow1.Save(ImagePath(UserProjectsFolder & "\Resources\Images\arrow1.gif"))
         End If
         If Not My.Computer.FileSystem.FileExists(UserProjectsFolder & "\Resources\Images\answer.gif") Then
-            My.Resources.answer.Save(UserProjectsFolder & "\Resources\Images\answer.gif")
+            My.Resources.answer.Save(ImagePath(UserProjectsFolder & "\Resources\Images\answer.gif"))
         End If
 
         If Not My.Computer.FileSystem.FileExists(UserProjectsFolder & "\Resources\Images\f.gif") Then
-            My.Resources.f.Save(UserProjectsFolder & "\Resources\Images\f.gif")
+            My.Resources.f.Save(ImagePath(UserProjectsFolder & "\Resources\Images\f.gif"))
         End If
         If Not My.Computer.FileSystem.FileExists(UserProjectsFolder & "\Resources\Images\info.gif") Then
-            My.Resources.info.Save(UserProjectsFolder & "\Resources\Images\info.gif")
+            My.Resources.info.Save(ImagePath(UserProjectsFolder & "\Resources\Images\info.gif"))
         End If
         If Not My.Computer.FileSystem.FileExists(UserProjectsFolder & "\Resources\Images\missing.gif") Then
-            My.Resources.missing.Save(UserProjectsFolder & "\Resources\Images\missing.gif")
+            My.Resources.missing.Save(ImagePath(UserProjectsFolder & "\Resources\Images\missing.gif"))
         End If
         If Not My.Computer.FileSystem.FileExists(UserProjectsFolder & "\Resources\Images\scroller_up.gif") Then
-            My.Resources.scroller_up.Save(UserProjectsFolder & "\Resources\Images\scroller_up.gif")
+            My.Resources.scroller_up.Save(ImagePath(UserProjectsFolder & "\Resources\Images\scroller_up.gif"))
         End If
         If Not My.Computer.FileSystem.FileExists(UserProjectsFolder & "\Resources\Images\scroller_up_button.gif") Then
-            My.Resources.scroller_up_button.Save(UserProjectsFolder & "\Resources\Images\scroller_up_button.gif")
+            My.Resources.scroller_up_button.Save(ImagePath(UserProjectsFolder & "\Resources\Images\scroller_up_button.gif"))
         End If
         If Not My.Computer.FileSystem.FileExists(UserProjectsFolder & "\Resources\Images\scroller_down.gif") Then
-            My.Resources.scroller_down.Save(UserProjectsFolder & "\Resources\Images\scroller_down.gif")
+            My.Resources.scroller_down.Save(ImagePath(UserProjectsFolder & "\Resources\Images\scroller_down.gif"))
         End If
         If Not My.Computer.FileSystem.FileExists(UserProjectsFolder & "\Resources\Images\scroller_down_button.gif") Then
-            My.Resources.scroller_down_button.Save(UserProjectsFolder & "\Resources\Images\scroller_down_button.gif")
+            My.Resources.scroller_down_button.Save(ImagePath(UserProjectsFolder & "\Resources\Images\scroller_down_button.gif"))
         End If
 
         If Not My.Computer.FileSystem.FileExists(UserProjectsFolder & "\Resources\Images\malta.gif") Then
-            My.Resources.malta.Save(UserProjectsFolder & "\Resources\Images\malta.gif")
+            My.Resources.malta.Save(ImagePath(UserProjectsFolder & "\Resources\Images\malta.gif"))
         End If
         If Not My.Computer.FileSystem.FileExists(UserProjectsFolder & "\Resources\Images\mexico.gif") Then
-            My.Resources.mexico.Save(UserProjectsFolder & "\Resources\Images\mexico.gif")
+            My.Resources.mexico.Save(ImagePath(UserProjectsFolder & "\Resources\Images\mexico.gif"))
         End If
         If Not My.Computer.FileSystem.FileExists(UserProjectsFolder & "\Resources\Images\monaco.gif") Then
-            My.Resources.monaco.Save(UserProjectsFolder & "\Resources\Images\monaco.gif")
+            My.Resources.monaco.Save(ImagePath(UserProjectsFolder & "\Resources\Images\monaco.gif"))
         End If
         If Not My.Computer.FileSystem.FileExists(UserProjectsFolder & "\Resources\Images\nepal.gif") Then
-            My.Resources.nepal.Save(UserProjectsFolder & "\Resources\Images\nepal.gif")
+            My.Resources.nepal.Save(ImagePath(UserProjectsFolder & "\Resources\Images\nepal.gif"))
         End If
         If Not My.Computer.FileSystem.FileExists(UserProjectsFolder & "\Resources\Images\newzeal.gif") Then
-            My.Resources.newzeal.Save(UserProjectsFolder & "\Resources\Images\newzeal.gif")
+            My.Resources.newzeal.Save(ImagePath(UserProjectsFolder & "\Resources\Images\newzeal.gif"))
         End If
         If Not My.Computer.FileSystem.FileExists(UserProjectsFolder & "\Resources\Images\norway.gif") Then
-            My.Resources.norway.Save(UserProjectsFolder & "\Resources\Images\norway.gif")
+            My.Resources.norway.Save(ImagePath(UserProjectsFolder & "\Resources\Images\norway.gif"))
         End If
         If Not My.Computer.FileSystem.FileExists(UserProjectsFolder & "\Resources\Images\portugal.gif") Then
-            My.Resources.portugal.Save(UserProjectsFolder & "\Resources\Images\portugal.gif")
+            My.Resources.portugal.Save(ImagePath(UserProjectsFolder & "\Resources\Images\portugal.gif"))
         End If
         If Not My.Computer.FileSystem.FileExists(UserProjectsFolder & "\Resources\Images\russia.gif") Then
-            My.Resources.russia.Save(UserProjectsFolder & "\Resources\Images\russia.gif")
+            My.Resources.russia.Save(ImagePath(UserProjectsFolder & "\Resources\Images\russia.gif"))
         End If
         If Not My.Computer.FileSystem.FileExists(UserProjectsFolder & "\Resources\Images\safrica.gif") Then
-            My.Resources.safrica.Save(UserProjectsFolder & "\Resources\Images\safrica.gif")
+            My.Resources.safrica.Save(ImagePath(UserProjectsFolder & "\Resources\Images\safrica.gif"))
         End If
         If Not My.Computer.FileSystem.FileExists(UserProjectsFolder & "\Resources\Images\seychell.gif") Then
-            My.Resources.seychell.Save(UserProjectsFolder & "\Resources\Images\seychell.gif")
+            My.Resources.seychell.Save(ImagePath(UserProjectsFolder & "\Resources\Images\seychell.gif"))
         End If
         If Not My.Computer.FileSystem.FileExists(UserProjectsFolder & "\Resources\Images\tunisia.gif") Then
-            My.Resources.tunisia.Save(UserProjectsFolder & "\Resources\Images\tunisia.gif")
+            My.Resources.tunisia.Save(ImagePath(UserProjectsFolder & "\Resources\Images\tunisia.gif"))
         End If
         If Not My.Computer.FileSystem.FileExists(UserProjectsFolder & "\Resources\Images\un.gif") Then
-            My.Resources.un.Save(UserProjectsFolder & "\Resources\Images\un.gif")
+            My.Resources.un.Save(ImagePath(UserProjectsFolder & "\Resources\Images\un.gif"))
         End If
         If Not My.Computer.FileSystem.FileExists(UserProjectsFolder & "\Resources\Images\vatican.gif") Then
-            My.Resources.vatican.Save(UserProjectsFolder & "\Resources\Images\vatican.gif")
+            My.Resources.vatican.Save(ImagePath(UserProjectsFolder & "\Resources\Images\vatican.gif"))
         End If
         If Not My.Computer.FileSystem.FileExists(UserProjectsFolder & "\Resources\Images\vietnam.gif") Then
-            My.Resources.vietnam.Save(UserProjectsFolder & "\Resources\Images\vietnam.gif")
+            My.Resources.vietnam.Save(ImagePath(UserProjectsFolder & "\Resources\Images\vietnam.gif"))
         End If
         If Not My.Computer.FileSystem.FileExists(UserProjectsFolder & "\Resources\Images\zimbabwe.gif") Then
-            My.Resources.zimbabwe.Save(UserProjectsFolder & "\Resources\Images\zimbabwe.gif")
+            My.Resources.zimbabwe.Save(ImagePath(UserProjectsFolder & "\Resources\Images\zimbabwe.gif"))
         End If
         If Not My.Computer.FileSystem.FileExists(UserProjectsFolder & "\Resources\Images\img6.gif") Then
-            My.Resources.img6.Save(UserProjectsFolder & "\Resources\Images\img6.gif")
+            My.Resources.img6.Save(ImagePath(UserProjectsFolder & "\Resources\Images\img6.gif"))
         End If
         ' The resource property carries a leading underscore because a Visual Basic identifier
         ' cannot start with a digit. The file on disk is named without it.
         If Not My.Computer.FileSystem.FileExists(UserProjectsFolder & "\Resources\Images\1a.gif") Then
-            My.Resources._1a.Save(UserProjectsFolder & "\Resources\Images\1a.gif")
+            My.Resources._1a.Save(ImagePath(UserProjectsFolder & "\Resources\Images\1a.gif"))
         End If
         If Not My.Computer.FileSystem.FileExists(UserProjectsFolder & "\Resources\Images\2a.gif") Then
-            My.Resources._2a.Save(UserProjectsFolder & "\Resources\Images\2a.gif")
+            My.Resources._2a.Save(ImagePath(UserProjectsFolder & "\Resources\Images\2a.gif"))
         End If
         If Not My.Computer.FileSystem.FileExists(UserProjectsFolder & "\Resources\Images\3a.gif") Then
-            My.Resources._3a.Save(UserProjectsFolder & "\Resources\Images\3a.gif")
+            My.Resources._3a.Save(ImagePath(UserProjectsFolder & "\Resources\Images\3a.gif"))
         End If
         If Not My.Computer.FileSystem.FileExists(UserProjectsFolder & "\Resources\Images\bulb.gif") Then
-            My.Resources.bulb.Save(UserProjectsFolder & "\Resources\Images\bulb.gif")
+            My.Resources.bulb.Save(ImagePath(UserProjectsFolder & "\Resources\Images\bulb.gif"))
         End If
         If Not My.Computer.FileSystem.FileExists(UserProjectsFolder & "\Resources\Images\money2.gif") Then
-            My.Resources.money2.Save(UserProjectsFolder & "\Resources\Images\money2.gif")
+            My.Resources.money2.Save(ImagePath(UserProjectsFolder & "\Resources\Images\money2.gif"))
         End If
         If Not My.Computer.FileSystem.FileExists(UserProjectsFolder & "\Resources\Images\p1.gif") Then
-            My.Resources.p1.Save(UserProjectsFolder & "\Resources\Images\p1.gif")
+            My.Resources.p1.Save(ImagePath(UserProjectsFolder & "\Resources\Images\p1.gif"))
         End If
         If Not My.Computer.FileSystem.FileExists(UserProjectsFolder & "\Resources\Images\p2.gif") Then
-            My.Resources.p2.Save(UserProjectsFolder & "\Resources\Images\p2.gif")
+            My.Resources.p2.Save(ImagePath(UserProjectsFolder & "\Resources\Images\p2.gif"))
         End If
         If Not My.Computer.FileSystem.FileExists(UserProjectsFolder & "\Resources\Images\p3.gif") Then
-            My.Resources.p3.Save(UserProjectsFolder & "\Resources\Images\p3.gif")
+            My.Resources.p3.Save(ImagePath(UserProjectsFolder & "\Resources\Images\p3.gif"))
         End If
         If Not My.Computer.FileSystem.FileExists(UserProjectsFolder & "\Resources\Images\p4.gif") Then
-            My.Resources.p4.Save(UserProjectsFolder & "\Resources\Images\p4.gif")
+            My.Resources.p4.Save(ImagePath(UserProjectsFolder & "\Resources\Images\p4.gif"))
         End If
         If Not My.Computer.FileSystem.FileExists(UserProjectsFolder & "\Resources\Images\p5.gif") Then
-            My.Resources.p5.Save(UserProjectsFolder & "\Resources\Images\p5.gif")
+            My.Resources.p5.Save(ImagePath(UserProjectsFolder & "\Resources\Images\p5.gif"))
         End If
         If Not My.Computer.FileSystem.FileExists(UserProjectsFolder & "\Resources\Images\play1.gif") Then
-            My.Resources.play1.Save(UserProjectsFolder & "\Resources\Images\play1.gif")
+            My.Resources.play1.Save(ImagePath(UserProjectsFolder & "\Resources\Images\play1.gif"))
         End If
         If Not My.Computer.FileSystem.FileExists(UserProjectsFolder & "\Resources\Images\play2.gif") Then
-            My.Resources.play2.Save(UserProjectsFolder & "\Resources\Images\play2.gif")
+            My.Resources.play2.Save(ImagePath(UserProjectsFolder & "\Resources\Images\play2.gif"))
         End If
         If Not My.Computer.FileSystem.FileExists(UserProjectsFolder & "\Resources\Images\quest.gif") Then
-            My.Resources.quest.Save(UserProjectsFolder & "\Resources\Images\quest.gif")
+            My.Resources.quest.Save(ImagePath(UserProjectsFolder & "\Resources\Images\quest.gif"))
         End If
         If Not My.Computer.FileSystem.FileExists(UserProjectsFolder & "\Resources\Images\w1.gif") Then
-            My.Resources.w1.Save(UserProjectsFolder & "\Resources\Images\w1.gif")
+            My.Resources.w1.Save(ImagePath(UserProjectsFolder & "\Resources\Images\w1.gif"))
         End If
         If Not My.Computer.FileSystem.FileExists(UserProjectsFolder & "\Resources\Images\w2.gif") Then
-            My.Resources.w2.Save(UserProjectsFolder & "\Resources\Images\w2.gif")
+            My.Resources.w2.Save(ImagePath(UserProjectsFolder & "\Resources\Images\w2.gif"))
         End If
         If Not My.Computer.FileSystem.FileExists(UserProjectsFolder & "\Resources\Images\w3.gif") Then
-            My.Resources.w3.Save(UserProjectsFolder & "\Resources\Images\w3.gif")
+            My.Resources.w3.Save(ImagePath(UserProjectsFolder & "\Resources\Images\w3.gif"))
         End If
         If Not My.Computer.FileSystem.FileExists(UserProjectsFolder & "\Resources\Images\w4.gif") Then
-            My.Resources.w4.Save(UserProjectsFolder & "\Resources\Images\w4.gif")
+            My.Resources.w4.Save(ImagePath(UserProjectsFolder & "\Resources\Images\w4.gif"))
         End If
         If Not My.Computer.FileSystem.FileExists(UserProjectsFolder & "\Resources\Images\w5.gif") Then
-            My.Resources.w5.Save(UserProjectsFolder & "\Resources\Images\w5.gif")
+            My.Resources.w5.Save(ImagePath(UserProjectsFolder & "\Resources\Images\w5.gif"))
         End If
         If Not My.Computer.FileSystem.FileExists(UserProjectsFolder & "\Resources\Images\w6.gif") Then
-            My.Resources.w6.Save(UserProjectsFolder & "\Resources\Images\w6.gif")
+            My.Resources.w6.Save(ImagePath(UserProjectsFolder & "\Resources\Images\w6.gif"))
         End If
         If Not My.Computer.FileSystem.FileExists(UserProjectsFolder & "\Resources\Images\bkground1.gif") Then
-            My.Resources.bkground1.Save(UserProjectsFolder & "\Resources\Images\bkground1.gif")
+            My.Resources.bkground1.Save(ImagePath(UserProjectsFolder & "\Resources\Images\bkground1.gif"))
         End If
         'Add new file r_select
         If Not My.Computer.FileSystem.FileExists(UserProjectsFolder & "\Resources\Images\r-select.png") Then
             ' The file name uses a hyphen where the resource property uses an underscore, so keep
             ' both in step when renaming.
-            My.Resources.r_select.Save(UserProjectsFolder & "\Resources\Images\r-select.png")
+            My.Resources.r_select.Save(ImagePath(UserProjectsFolder & "\Resources\Images\r-select.png"))
         End If
         'Add new file r_unselect
         If Not My.Computer.FileSystem.FileExists(UserProjectsFolder & "\Resources\Images\r-unselect.png") Then
-            My.Resources.r_unselect.Save(UserProjectsFolder & "\Resources\Images\r-unselect.png")
+            My.Resources.r_unselect.Save(ImagePath(UserProjectsFolder & "\Resources\Images\r-unselect.png"))
         End If
         'Add new file button
         If Not My.Computer.FileSystem.FileExists(UserProjectsFolder & "\Resources\Images\button.png") Then
-            My.Resources.button.Save(UserProjectsFolder & "\Resources\Images\button.png")
+            My.Resources.button.Save(ImagePath(UserProjectsFolder & "\Resources\Images\button.png"))
         End If
         'Add new file button1
         If Not My.Computer.FileSystem.FileExists(UserProjectsFolder & "\Resources\Images\button1.png") Then
-            My.Resources.button1.Save(UserProjectsFolder & "\Resources\Images\button1.png")
+            My.Resources.button1.Save(ImagePath(UserProjectsFolder & "\Resources\Images\button1.png"))
         End If
         ' Unlike the other images, the two checkbox images are deleted first, so the bundled
         ' version replaces any existing copy at every start. If the delete fails, the FileExists
@@ -303,7 +303,7 @@ Partial Module mdlFileAccess
             End Try
         End If
         If Not My.Computer.FileSystem.FileExists(UserProjectsFolder & "\Resources\Images\checkbox_Checked.png") Then
-            My.Resources.checkbox_Checked.Save(UserProjectsFolder & "\Resources\Images\checkbox_Checked.png")
+            My.Resources.checkbox_Checked.Save(ImagePath(UserProjectsFolder & "\Resources\Images\checkbox_Checked.png"))
         End If
         If My.Computer.FileSystem.FileExists(UserProjectsFolder & "\Resources\Images\checkbox_Unchecked.png") Then
             Try
@@ -312,17 +312,17 @@ Partial Module mdlFileAccess
             End Try
         End If
         If Not My.Computer.FileSystem.FileExists(UserProjectsFolder & "\Resources\Images\checkbox_Unchecked.png") Then
-            My.Resources.checkbox_Unchecked.Save(UserProjectsFolder & "\Resources\Images\checkbox_Unchecked.png")
+            My.Resources.checkbox_Unchecked.Save(ImagePath(UserProjectsFolder & "\Resources\Images\checkbox_Unchecked.png"))
         End If
 
         If Not My.Computer.FileSystem.FileExists(UserProjectsFolder & "\Resources\Images\bkground25.gif") Then
-            My.Resources.bkground25.Save(UserProjectsFolder & "\Resources\Images\bkground25.gif")
+            My.Resources.bkground25.Save(ImagePath(UserProjectsFolder & "\Resources\Images\bkground25.gif"))
         End If
         If Not My.Computer.FileSystem.FileExists(UserProjectsFolder & "\Resources\Images\seal.gif") Then
-            My.Resources.seal.Save(UserProjectsFolder & "\Resources\Images\seal.gif")
+            My.Resources.seal.Save(ImagePath(UserProjectsFolder & "\Resources\Images\seal.gif"))
         End If
         If Not My.Computer.FileSystem.FileExists(UserProjectsFolder & "\Resources\Images\trademark.jpg") Then
-            My.Resources.trademark.Save(UserProjectsFolder & "\Resources\Images\trademark.jpg")
+            My.Resources.trademark.Save(ImagePath(UserProjectsFolder & "\Resources\Images\trademark.jpg"))
         End If
         If Not My.Computer.FileSystem.DirectoryExists(UserProjectsFolder & "\Resources\Sounds") Then
             My.Computer.FileSystem.CreateDirectory(UserProjectsFolder & "\Resources\Sounds")

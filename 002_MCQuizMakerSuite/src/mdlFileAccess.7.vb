@@ -44,6 +44,7 @@ Partial Module mdlFileAccess
             ' 11 characters, and the result is c:\b\w.exe. Without ".exe", InStrRev gives 0 and
             ' only the first three characters are kept.
             sPath = Replace(Left(sPath, InStrRev(sPath, ".exe") + 3), """", "")
+            DefaultBrowser = sPath
 
         Catch
         End Try
@@ -57,14 +58,14 @@ Partial Module mdlFileAccess
     Public Function GetImageFromFile(ByVal sFile As String) As Image
         If My.Computer.FileSystem.FileExists(sFile) = False Then
             sFile = UserProjectsFolder & "\Resources\Images\missing.gif"
-            Return Image.FromFile(UserProjectsFolder & "\Resources\Images\missing.gif")
+            Return Image.FromFile(ImagePath(UserProjectsFolder & "\Resources\Images\missing.gif"))
         End If
 
         ' IsFileOpen shows its own message box before returning False, so no further message is
         ' needed here.
         If IsFileOpen(sFile) = False Then
             sFile = UserProjectsFolder & "\Resources\Images\missing.gif"
-            Return Image.FromFile(UserProjectsFolder & "\Resources\Images\missing.gif")
+            Return Image.FromFile(ImagePath(UserProjectsFolder & "\Resources\Images\missing.gif"))
         End If
         ' The bytes are copied into memory and the file is closed before decoding, because
         ' Image.FromFile keeps its file locked for as long as the Image lives. This way the user's
@@ -81,6 +82,14 @@ Partial Module mdlFileAccess
         ' stay open for as long as the Image is used.
         Dim stream As MemoryStream = New MemoryStream(arrBytes)
         Return Image.FromStream(stream)
+    End Function
+
+    ''' <summary>
+    ''' GDI+ opens and saves an image on the path exactly as given, so the path gets the separators
+    ''' of the system the program runs on.
+    ''' </summary>
+    Private Function ImagePath(ByVal FilePath As String) As String
+        Return FilePath.Replace("\"c, Path.DirectorySeparatorChar)
     End Function
 
     Public Function SaveXMLTempFile(ByVal Text As String) As String

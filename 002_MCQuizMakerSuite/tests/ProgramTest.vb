@@ -1,0 +1,114 @@
+Imports System.Reflection
+Imports Microsoft.Win32
+
+<Assembly: CollectionBehavior(DisableTestParallelization:=True)>
+
+''' <summary>
+''' Each test runs the program's code on a home of its own, set up as Sub Main sets it up: the
+''' program-wide fields start empty, the folders point into a new temporary folder, and there is a
+''' quiz object. Dialogs that the code opens are answered with Answer.
+''' </summary>
+Public MustInherit Class ProgramTest
+    Implements IDisposable
+
+    Protected ReadOnly Home As String = Path.Combine(Path.GetTempPath(), Path.GetRandomFileName())
+    Protected ReadOnly Projects As String = Path.Combine(Home, "My Quizzes")
+    ''' <summary>What the answered dialogs showed: their title, labels and message.</summary>
+    Protected ReadOnly Shown As New List(Of String)
+    Private ReadOnly Answering As New List(Of Timer)
+    Private BrowserRegistered As Boolean, BrowserCommand As Object
+
+    Protected Sub New()
+        For Each field As FieldInfo In GetType(mdlGlobals).GetFields()
+            field.SetValue(Nothing, Nothing)
+        Next
+        LangChoice = "en"
+        LangChoiceInterface = "en"
+        UserProjectsFolder = Home & "\My Quizzes"
+        UserTempFolder = UserProjectsFolder & "\Resources\Temp"
+        CommonApplicationFolder = Home & "\Common"
+        CommonFilesFolder = Home & "\Files"
+        MCQuizObj = New QuizObject
+        CurrentQuizObject = MCQuizObj
+        ResourcesManager = Global.MC_Quiz_Maker_Suite.My.Resources.ResourceManager
+        Directory.CreateDirectory(Projects)
+    End Sub
+
+    Public Overridable Sub Dispose() Implements IDisposable.Dispose
+        Answering.ForEach(Sub(t) t.Dispose())
+        If BrowserRegistered Then
+            Using key As RegistryKey = Registry.ClassesRoot.CreateSubKey("http\shell\open\command")
+                If BrowserCommand Is Nothing Then key.DeleteValue("", False) Else key.SetValue("", BrowserCommand)
+            End Using
+        End If
+        Directory.Delete(Home, True)
+    End Sub
+
+    ''' <summary>
+    ''' Registers as the default browser a script that writes its arguments to a log; Dispose puts
+    ''' back the command that was there.
+    ''' </summary>
+    Protected Function RegisterBrowser() As String
+        Dim script As String = Path.Combine(Home, "browser.exe")
+        File.WriteAllText(script, "#!/bin/sh" & vbLf & "echo ""$@"" >> """ & Path.Combine(Home, "browser.log") & """" & vbLf)
+        Process.Start("chmod", "+x """ & script & """").WaitForExit()
+        Using key As RegistryKey = Registry.ClassesRoot.CreateSubKey("http\shell\open\command")
+            BrowserRegistered = True
+            BrowserCommand = key.GetValue("")
+            key.SetValue("", """" & script & """ -- ""%1""")
+        End Using
+        Return script
+    End Function
+
+    ''' <summary>The argument lines the registered browser was started with.</summary>
+    Protected Function Launched(Optional ByVal Expected As Integer = 1) As String()
+        Dim log As String = Path.Combine(Home, "browser.log")
+        Dim until As DateTime = DateTime.Now.AddSeconds(10)
+        While DateTime.Now < until AndAlso (Not File.Exists(log) OrElse File.ReadAllLines(log).Length < Expected)
+            Threading.Thread.Sleep(100)
+        End While
+        Return If(File.Exists(log), File.ReadAllLines(log), New String() {})
+    End Function
+
+    ''' <summary>
+    ''' Answers the dialogs that open from now on, in turn: each new form goes to the next action,
+    ''' after its title, labels and message are added to Shown.
+    ''' </summary>
+    Protected Sub Answer(ByVal ParamArray Actions() As Action(Of Form))
+        Dim seen As New List(Of Form)(Application.OpenForms.Cast(Of Form))
+        Dim count As Integer = 0
+        Dim t As New Timer With {.Interval = 100}
+        AddHandler t.Tick, Sub()
+                               Dim dialog As Form = Application.OpenForms.Cast(Of Form).LastOrDefault(Function(f) f.Visible AndAlso Not seen.Contains(f))
+                               If dialog Is Nothing Then Exit Sub
+                               seen.Add(dialog)
+                               Shown.Add(dialog.Text)
+                               Dim message As FieldInfo = dialog.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance)
+                               If message IsNot Nothing Then Shown.Add(CStr(message.GetValue(dialog)))
+                               Shown.AddRange(All(Of Label)(dialog).Select(Function(l) l.Text))
+                               count += 1
+                               If count = Actions.Length Then t.Stop()
+                               Actions(count - 1)(dialog)
+                           End Sub
+        Answering.Add(t)
+        t.Start()
+    End Sub
+
+    ''' <summary>Clicks the dialog's button with this text (an ampersand in it is ignored).</summary>
+    Protected Shared Function Click(ByVal Text As String) As Action(Of Form)
+        Return Sub(dialog) All(Of Button)(dialog).First(Function(b) b.Text.Replace("&", "") = Text).PerformClick()
+    End Function
+
+    ''' <summary>Types the file name into a file dialog and presses its Open or Save button.</summary>
+    Protected Shared Function Choose(ByVal FileName As String) As Action(Of Form)
+        Return Sub(dialog)
+                   All(Of ComboBox)(dialog).First(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown).Text = FileName
+                   All(Of Button)(dialog).First(Function(b) b.Text = "&Open" OrElse b.Text = "&Save").PerformClick()
+               End Sub
+    End Function
+
+    Protected Shared Function All(Of T As Control)(ByVal Parent As Control) As IEnumerable(Of T)
+        Return Parent.Controls.OfType(Of T).Concat(Parent.Controls.Cast(Of Control).SelectMany(Function(c) All(Of T)(c)))
+    End Function
+
+End Class
