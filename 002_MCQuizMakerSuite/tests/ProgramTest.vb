@@ -13,10 +13,10 @@ Public MustInherit Class ProgramTest
 
     Protected ReadOnly Home As String = Path.Combine(Path.GetTempPath(), Path.GetRandomFileName())
     Protected ReadOnly Projects As String = Path.Combine(Home, "My Quizzes")
-    ''' <summary>What the answered dialogs showed: their title, labels and message.</summary>
+    ''' <summary>What the answered dialogs showed: their title, message, labels and boxes.</summary>
     Protected ReadOnly Shown As New List(Of String)
     Private ReadOnly Answering As New List(Of Timer)
-    Private BrowserRegistered As Boolean, BrowserCommand As Object
+    Private ReadOnly PutBack As New List(Of Action)
 
     Protected Sub New()
         For Each field As FieldInfo In GetType(mdlGlobals).GetFields()
@@ -36,11 +36,7 @@ Public MustInherit Class ProgramTest
 
     Public Overridable Sub Dispose() Implements IDisposable.Dispose
         Answering.ForEach(Sub(t) t.Dispose())
-        If BrowserRegistered Then
-            Using key As RegistryKey = Registry.ClassesRoot.CreateSubKey("http\shell\open\command")
-                If BrowserCommand Is Nothing Then key.DeleteValue("", False) Else key.SetValue("", BrowserCommand)
-            End Using
-        End If
+        PutBack.ForEach(Sub(a) a())
         Directory.Delete(Home, True)
     End Sub
 
@@ -52,13 +48,27 @@ Public MustInherit Class ProgramTest
         Dim script As String = Path.Combine(Home, "browser.exe")
         File.WriteAllText(script, "#!/bin/sh" & vbLf & "echo ""$@"" >> """ & Path.Combine(Home, "browser.log") & """" & vbLf)
         Process.Start("chmod", "+x """ & script & """").WaitForExit()
-        Using key As RegistryKey = Registry.ClassesRoot.CreateSubKey("http\shell\open\command")
-            BrowserRegistered = True
-            BrowserCommand = key.GetValue("")
-            key.SetValue("", """" & script & """ -- ""%1""")
-        End Using
+        SetRegistry("HKEY_CLASSES_ROOT\http\shell\open\command", "", """" & script & """ -- ""%1""")
         Return script
     End Function
+
+    ''' <summary>Sets (or with Nothing removes) a registry value; Dispose puts back what was there.</summary>
+    Protected Sub SetRegistry(ByVal KeyName As String, ByVal ValueName As String, ByVal Value As Object)
+        Dim found As Object = Registry.GetValue(KeyName, ValueName, Nothing)
+        PutBack.Insert(0, Sub() Put(KeyName, ValueName, found))
+        Put(KeyName, ValueName, Value)
+    End Sub
+
+    Private Shared Sub Put(ByVal KeyName As String, ByVal ValueName As String, ByVal Value As Object)
+        If Value IsNot Nothing Then
+            Registry.SetValue(KeyName, ValueName, Value)
+            Exit Sub
+        End If
+        Dim root As RegistryKey = If(KeyName.StartsWith("HKEY_CLASSES_ROOT"), Registry.ClassesRoot, Registry.CurrentUser)
+        Using key As RegistryKey = root.OpenSubKey(KeyName.Substring(KeyName.IndexOf("\") + 1), True)
+            If key IsNot Nothing Then key.DeleteValue(ValueName, False)
+        End Using
+    End Sub
 
     ''' <summary>The argument lines the registered browser was started with.</summary>
     Protected Function Launched(Optional ByVal Expected As Integer = 1) As String()
@@ -72,7 +82,7 @@ Public MustInherit Class ProgramTest
 
     ''' <summary>
     ''' Answers the dialogs that open from now on, in turn: each new form goes to the next action,
-    ''' after its title, labels and message are added to Shown.
+    ''' after what it shows is added to Shown.
     ''' </summary>
     Protected Sub Answer(ByVal ParamArray Actions() As Action(Of Form))
         Dim seen As New List(Of Form)(Application.OpenForms.Cast(Of Form))
@@ -86,6 +96,7 @@ Public MustInherit Class ProgramTest
                                Dim message As FieldInfo = dialog.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance)
                                If message IsNot Nothing Then Shown.Add(CStr(message.GetValue(dialog)))
                                Shown.AddRange(All(Of Label)(dialog).Select(Function(l) l.Text))
+                               Shown.AddRange(All(Of ComboBox)(dialog).Select(Function(c) c.Text))
                                count += 1
                                If count = Actions.Length Then t.Stop()
                                Actions(count - 1)(dialog)
@@ -103,7 +114,7 @@ Public MustInherit Class ProgramTest
     Protected Shared Function Choose(ByVal FileName As String) As Action(Of Form)
         Return Sub(dialog)
                    All(Of ComboBox)(dialog).First(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown).Text = FileName
-                   All(Of Button)(dialog).First(Function(b) b.Text = "&Open" OrElse b.Text = "&Save").PerformClick()
+                   All(Of Button)(dialog).First(Function(b) b.Text = "Open" OrElse b.Text = "Save").PerformClick()
                End Sub
     End Function
 
