@@ -389,7 +389,7 @@ Friend Class Form56
             Dim temp As String
             pasteThis = Text5.Text
             pasteThis = VB.Trim(pasteThis)
-            breakdown = Split(pasteThis, "-", 1)
+            breakdown = Split(pasteThis, "-", 4)
                 ' paste the breakdown to correct boxes
                 On Error Resume Next
                 Text3.Text = breakdown(0)

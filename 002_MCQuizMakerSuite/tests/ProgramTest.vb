@@ -44,9 +44,9 @@ Public MustInherit Class ProgramTest
     ''' Registers as the default browser a script that writes its arguments to a log; Dispose puts
     ''' back the command that was there.
     ''' </summary>
-    Protected Function RegisterBrowser() As String
-        Dim script As String = Path.Combine(Home, "browser.exe")
-        File.WriteAllText(script, "#!/bin/sh" & vbLf & "echo ""$@"" >> """ & Path.Combine(Home, "browser.log") & """" & vbLf)
+    Protected Function RegisterBrowser(Optional ByVal Name As String = "browser.exe") As String
+        Dim script As String = Path.Combine(Home, Name)
+        File.WriteAllText(script, "#!/bin/sh" & vbLf & "printf '%s\n' ""$*"" >> """ & Path.Combine(Home, "browser.log") & """" & vbLf)
         Process.Start("chmod", "+x """ & script & """").WaitForExit()
         SetRegistry("HKEY_CLASSES_ROOT\http\shell\open\command", "", """" & script & """ -- ""%1""")
         Return script
@@ -70,14 +70,15 @@ Public MustInherit Class ProgramTest
         End Using
     End Sub
 
-    ''' <summary>The argument lines the registered browser was started with.</summary>
+    ''' <summary>The argument lines the registered browser was started with, in the order they came.</summary>
     Protected Function Launched(Optional ByVal Expected As Integer = 1) As String()
         Dim log As String = Path.Combine(Home, "browser.log")
         Dim until As DateTime = DateTime.Now.AddSeconds(10)
-        While DateTime.Now < until AndAlso (Not File.Exists(log) OrElse File.ReadAllLines(log).Length < Expected)
+        Dim lines As Func(Of String()) = Function() If(File.Exists(log), File.ReadAllLines(log), New String() {})
+        While DateTime.Now < until AndAlso lines().Length < Expected
             Threading.Thread.Sleep(100)
         End While
-        Return If(File.Exists(log), File.ReadAllLines(log), New String() {})
+        Return lines()
     End Function
 
     ''' <summary>
@@ -99,7 +100,9 @@ Public MustInherit Class ProgramTest
                                Shown.AddRange(All(Of ComboBox)(dialog).Select(Function(c) c.Text))
                                count += 1
                                If count = Actions.Length Then t.Stop()
-                               Actions(count - 1)(dialog)
+                               ' Run from the message queue, not inside Tick, so that a dialog this one opens is answered too.
+                               Dim act As Action(Of Form) = Actions(count - 1)
+                               dialog.BeginInvoke(New MethodInvoker(Sub() act(dialog)))
                            End Sub
         Answering.Add(t)
         t.Start()
