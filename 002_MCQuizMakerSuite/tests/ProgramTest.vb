@@ -32,6 +32,11 @@ Public MustInherit Class ProgramTest
         CurrentQuizObject = MCQuizObj
         ResourcesManager = Global.MC_Quiz_Maker_Suite.My.Resources.ResourceManager
         Directory.CreateDirectory(Projects)
+        ' A dialog that no test answers is closed after a while, so that the test fails, not hangs.
+        Dim watchdog As New Timer With {.Interval = 5000}
+        AddHandler watchdog.Tick, Sub() Application.OpenForms.Cast(Of Form).Where(Function(f) f.Modal).ToList().ForEach(Sub(f) f.Close())
+        Answering.Add(watchdog)
+        watchdog.Start()
     End Sub
 
     Public Overridable Sub Dispose() Implements IDisposable.Dispose

@@ -4,7 +4,7 @@ Public Class StartTests
 
     <Fact>
     Public Sub Start_OnAFreshHome_FillsTheProjectAndSharedFoldersAndRunsTheWindow()
-        ' Under Mono the shared folder is fixed; what is there is put aside and back.
+        ' Under Mono the shared folder is fixed: what is there is put aside, and put back after.
         Dim sharedFolder As String = Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.CommonApplicationData), "Tornenor")
         Dim putAside As String = sharedFolder & "." & Path.GetRandomFileName()
         If Directory.Exists(sharedFolder) Then Directory.Move(sharedFolder, putAside)
@@ -39,10 +39,8 @@ Public Class StartTests
                 Assert.True(IO.File.Exists(Path.Combine(sharedFolder, file)), file)
             Next
         Finally
-            If Directory.Exists(putAside) Then
-                If Directory.Exists(sharedFolder) Then Directory.Delete(sharedFolder, True)
-                Directory.Move(putAside, sharedFolder)
-            End If
+            If Directory.Exists(sharedFolder) Then Directory.Delete(sharedFolder, True)
+            If Directory.Exists(putAside) Then Directory.Move(putAside, sharedFolder)
         End Try
     End Sub
 
