@@ -121,7 +121,7 @@ Public Class BaseForm
             ElseIf InStr(DefaultBrowser, "chrome", CompareMethod.Text) > 0 Then
                 m_DefaultBrowser.LaunchPattern = "exe -url ""location"""
             Else
-                m_DefaultBrowser.LaunchPattern = "exe """"location"""""
+                m_DefaultBrowser.LaunchPattern = "exe ""location"""
 
             End If
 

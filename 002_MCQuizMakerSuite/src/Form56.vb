@@ -242,15 +242,15 @@ Friend Class Form56
     Public Sub mnuCopy_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnuCopy.Click
         Dim DataObj As DataObject
         DataObj = New DataObject
-        If Me.ActiveControl.Name = "text3" Then
+        If Me.ActiveControl.Name = "Text3" Then
             DataObj.SetData(DataFormats.Text, Text3.SelectedText)
             Clipboard.SetDataObject(DataObj)
         End If
-        If Me.ActiveControl.Name = "text4" Then
+        If Me.ActiveControl.Name = "Text4" Then
             DataObj.SetData(DataFormats.Text, Text4.SelectedText)
             Clipboard.SetDataObject(DataObj)
         End If
-        If Me.ActiveControl.Name = "text5" Then
+        If Me.ActiveControl.Name = "Text5" Then
             DataObj.SetData(DataFormats.Text, Text5.SelectedText)
             Clipboard.SetDataObject(DataObj)
         End If

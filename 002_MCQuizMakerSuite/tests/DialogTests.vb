@@ -101,6 +101,21 @@ Public Class DialogTests
     End Sub
 
     <Fact>
+    Public Sub Registration_Copy_PutsTheSelectedOrderNumberOnTheClipboard()
+        Using registration As New Form56
+            registration.Show()
+            Clipboard.Clear()
+            registration.Text3.Text = "123456789"
+            registration.ActiveControl = registration.Text3
+            registration.Text3.SelectAll()
+
+            registration.mnuCopy.PerformClick()
+
+            Assert.Equal("123456789", Clipboard.GetText())
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub Registration_ExamineEntries_RefusesASerialThatFailsItsRules()
         Const RegistrationKey As String = "HKEY_CURRENT_USER\Software\VB and VBA Program Settings\MC Quiz Maker Global\Version"
         Using registration As New Form56

@@ -70,7 +70,7 @@ Public Class MainWindowTests
         FindDefaultBrowser()
         Window.Show()
         MCQuizObj.Count = 2
-        CurrentQuizObject.SavedFileToLocation = Path.Combine(Home, "quiz.html")
+        CurrentQuizObject.SavedFileToLocation = UserProjectsFolder & "\quiz.html"
 
         Window.Press(13)
         Assert.True(ReleaseMe)
@@ -79,8 +79,8 @@ Public Class MainWindowTests
         Assert.DoesNotContain("ViewAfter", Window.Calls)
         Window.Press(13)
 
-        Assert.Equal({Path.Combine(Home, "quiz.html")}, Launched())
-        Assert.Equal(Path.Combine(Home, "quiz.html"), TempHTMLFile)
+        Assert.Equal({"[" & UserProjectsFolder & "\quiz.html]"}, Launched())
+        Assert.Equal(UserProjectsFolder & "\quiz.html", TempHTMLFile)
         Assert.Equal("ViewAfter", Window.Calls.Last())
         Assert.True(MyBrowserIE And ViewerSelected)
     End Sub
@@ -93,7 +93,8 @@ Public Class MainWindowTests
         FireFoxBrowser = browser
         ChromeBrowser = browser
         Open()
-        TempHTMLFile = Path.Combine(Home, "temp.html")
+        TempHTMLFile = UserProjectsFolder & "\temp.html"
+        Dim page As String = "[" & TempHTMLFile & "]"
         Dim items As Menu.MenuItemCollection = Window.cMnuBrowsers.MenuItems
 
         Assert.Equal({"Default Browser", "Internet Explorer", "Firefox", "Chrome"}, items.Cast(Of MenuItem).Select(Function(m) m.Text))
@@ -101,7 +102,7 @@ Public Class MainWindowTests
             menuItem.PerformClick()
         Next
 
-        Assert.Equal({TempHTMLFile, "-nohome " & TempHTMLFile, "-url " & TempHTMLFile, "-url " & TempHTMLFile}.OrderBy(Function(l) l), Launched(4).OrderBy(Function(l) l))
+        Assert.Equal({page, "[-nohome]" & page, "[-url]" & page, "[-url]" & page}.OrderBy(Function(l) l), Launched(4).OrderBy(Function(l) l))
         Assert.True(ViewerSelected)
     End Sub
 
@@ -114,24 +115,24 @@ Public Class MainWindowTests
 
         Window.cMnuBrowsers.MenuItems.Cast(Of MenuItem).Single(Function(m) m.Text = "Microsoft Edge").PerformClick()
 
-        Assert.Equal({"-nohome " & TempHTMLFile}, Launched())
+        Assert.Equal({"[-nohome][" & TempHTMLFile & "]"}, Launched())
     End Sub
 
     <Fact>
     Public Sub GetMeAfterSave_OpensTheSavedFile_TheScormIndexOrTheMht()
-        RegisterBrowser("firefox.exe")
+        RegisterBrowser()
         FindDefaultBrowser()
         Window.Show()
-        CurrentQuizObject.SavedFileToLocation = Path.Combine(Home, "saved.html")
+        CurrentQuizObject.SavedFileToLocation = UserProjectsFolder & "\saved.html"
 
         Assert.Null(Window.GetMeAfterSave())
-        Assert.Equal({"-url " & Path.Combine(Home, "saved.html")}, Launched(1))
+        Assert.Equal({"[" & UserProjectsFolder & "\saved.html]"}, Launched(1))
         scorm = True
         Window.GetMeAfterSave()
-        Assert.Equal("-url " & UserTempFolder & "\FTPUpload\index.html", Launched(2).Last())
+        Assert.Equal("[" & UserTempFolder & "\FTPUpload\index.html]", Launched(2).Last())
         SaveOption = 3
         Window.GetMeAfterSave()
-        Assert.Equal("-url " & UserTempFolder & "\temp.mht", Launched(3).Last())
+        Assert.Equal("[" & UserTempFolder & "\temp.mht]", Launched(3).Last())
     End Sub
 
     <Fact>

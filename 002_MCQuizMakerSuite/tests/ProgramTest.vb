@@ -46,12 +46,12 @@ Public MustInherit Class ProgramTest
     End Sub
 
     ''' <summary>
-    ''' Registers as the default browser a script that writes its arguments to a log; Dispose puts
-    ''' back the command that was there.
+    ''' Registers as the default browser a script that writes its arguments to a log, each in
+    ''' brackets, a line a launch; Dispose puts back the command that was there.
     ''' </summary>
     Protected Function RegisterBrowser(Optional ByVal Name As String = "browser.exe") As String
         Dim script As String = Path.Combine(Home, Name)
-        File.WriteAllText(script, "#!/bin/sh" & vbLf & "printf '%s\n' ""$*"" >> """ & Path.Combine(Home, "browser.log") & """" & vbLf)
+        File.WriteAllText(script, "#!/bin/sh" & vbLf & "printf '%s\n' ""$(printf '[%s]' ""$@"")"" >> """ & Path.Combine(Home, "browser.log") & """" & vbLf)
         Process.Start("chmod", "+x """ & script & """").WaitForExit()
         SetRegistry("HKEY_CLASSES_ROOT\http\shell\open\command", "", """" & script & """ -- ""%1""")
         Return script
