@@ -9,6 +9,7 @@ Partial Class Thumbnail
             If Not (components Is Nothing) Then
                 components.Dispose()
             End If
+            If Not (ThumbImage Is Nothing) Then ThumbImage.Dispose()
         End If
         MyBase.Dispose(disposing)
     End Sub

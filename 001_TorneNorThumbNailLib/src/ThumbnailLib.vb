@@ -196,8 +196,8 @@ Partial Public Class ThumbnailPanel
         FI = Nothing
 
         Try
-            ' Loading the image only checks that the file decodes. A file that fails returns False
-            ' before any tile is created.
+            ' Loading the image only checks that the file decodes, and it is disposed straight
+            ' after. A file that fails returns False before any tile is created.
             PicBox = Image.FromFile(Path_and_Filename)
         Catch ex As Exception
             PicBox = Nothing
@@ -205,6 +205,7 @@ Partial Public Class ThumbnailPanel
             Exit Function
         End Try
 
+        PicBox.Dispose()
         PicBox = Nothing
 
         Thumb = New Thumbnail
@@ -286,9 +287,10 @@ Partial Public Class ThumbnailPanel
             Exit Sub
         End If
 
-        ' The lowest reachable scroll value is Maximum - LargeChange + 1, so an odd span is
-        ' rounded up to the next even number and an even span is kept. For example, 500 - 391 =
-        ' 109 gives 110, and 500 - 392 = 108 stays 108.
+        ' The highest value the scroll bar can reach is Maximum - LargeChange + 1. An odd span is
+        ' rounded up to that value, the next even number, and an even span is kept, where the
+        ' panel's bottom meets the control's. For example, 500 - 391 = 109 gives 110, and
+        ' 500 - 392 = 108 stays 108.
         Dim iModulus As Integer = (VScrollBar1.Maximum - VScrollBar1.LargeChange) Mod 2
         Dim iMaximum As Integer
         If iModulus = 1 Then
@@ -433,6 +435,8 @@ Partial Public Class ThumbnailPanel
 
     Private Sub tmrDelay_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tmrDelay.Tick
 
+        ' Stopped first, so no tick comes while DoEvents runs in the layout.
+        tmrDelay.Enabled = False
         DoResizeEvent()
 
         'Stop the timer from ticking any more
@@ -511,7 +515,10 @@ Partial Public Class ThumbnailPanel
     ''' <remarks>This function should be called along with the Garbage Collector calls.</remarks>
     Public Sub ClearPanel()
 
-        ' Clear removes the tiles from the panel without disposing them.
+        ' Each tile is disposed, which also takes it out of the panel, and Clear removes the rest.
+        For i As Integer = Panel1.Controls.Count - 1 To 0 Step -1
+            Panel1.Controls(i).Dispose()
+        Next
         Panel1.Controls.Clear()
         CurrentControlCount = 0
         VScrollBar1.Visible = False

@@ -114,8 +114,11 @@ Public Class ThumbnailPanelTests
         Panel.SetNoImageNoticeText = "Nothing here"
         Panel.AddPicture(Picture("a.png"))
         Panel.AddPicture(Picture("b.png"))
+        Dim tile As Control = Panel.Panel1.Controls(0)
 
         Panel.ClearPanel()
+
+        Assert.True(tile.IsDisposed)
 
         Assert.Equal(0, Panel.ThumbnailCount)
         Assert.Equal(0, Panel.Panel1.Controls.Count)

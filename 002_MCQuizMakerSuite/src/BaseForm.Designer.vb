@@ -473,7 +473,7 @@ Partial Class BaseForm
         'MenuHTMLzip
         '
         Me.MenuHTMLzip.Index = 1
-        Me.MenuHTMLzip.Shortcut = System.Windows.Forms.Shortcut.CtrlZ
+        Me.MenuHTMLzip.Shortcut = System.Windows.Forms.Shortcut.CtrlShiftZ
         Me.MenuHTMLzip.Text = "Save"
         '
         'menuItem3
@@ -552,7 +552,7 @@ Partial Class BaseForm
         'mnuIPaste
         '
         Me.mnuIPaste.Index = 2
-        Me.mnuIPaste.Shortcut = System.Windows.Forms.Shortcut.CtrlP
+        Me.mnuIPaste.Shortcut = System.Windows.Forms.Shortcut.CtrlV
         Me.mnuIPaste.Text = "&Paste"
         '
         'MnuIUndo

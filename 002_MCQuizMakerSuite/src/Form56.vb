@@ -265,7 +265,7 @@ Friend Class Form56
     End Sub
 
     Public Sub mnuCut_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnuCut.Click
-        Clipboard.SetDataObject(Me.ActiveControl.Text)
+        TryCast(Me.ActiveControl, TextBox)?.Cut()
     End Sub
 
     Public Sub mnuDelete_Popup(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnuDelete.Popup

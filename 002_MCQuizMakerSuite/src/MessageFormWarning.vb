@@ -46,6 +46,7 @@ Public Class MessageFormWarning
         Dim EBook As New EBookView
         ' Blocks until the viewer closes; the results below are set only after that.
         EBook.showdialog()
+        EBook.Dispose()
 
         FeedBack = True
         ShowEBook = True

@@ -17,9 +17,9 @@ Partial Module mdlFileAccess
         sPath = Application.StartupPath & "multiple choice.exe"
         ' ufExists starts True and any folder that has to be created sets it to False. The full
         ' content copy runs only when it is False. Recreating a single missing subfolder, such as
-        ' Temp, is enough to recopy everything. Because every write below uses FileMode.Create or
-        ' a new StreamWriter, that recopy overwrites the sample quizzes, mc.mdb and the templates,
-        ' so user edits to those files are lost.
+        ' Temp, is enough to recopy everything. That recopy overwrites the templates, but the
+        ' sample quizzes and mc.mdb are written with FileMode.CreateNew, so those already there
+        ' keep the user's data.
         ufExists = True
         Try
             ' Parents are created before children because FSO CreateFolder does not create
@@ -211,7 +211,7 @@ Partial Module mdlFileAccess
             ' is silently skipped and the remaining files are still written.
             Try
                 resStream = My.Resources.cuckoo
-                ReDim fileData(resStream.Length)
+                ReDim fileData(resStream.Length - 1)
                 ' A single Read call is expected to return the whole resource. The count passes
                 ' through Int and is narrowed to Integer for Stream.Read, so a resource of 2 GB or
                 ' more would overflow here.
@@ -226,7 +226,7 @@ Partial Module mdlFileAccess
             End Try
             Try
                 resStream = My.Resources.bonus
-                ReDim fileData(resStream.Length)
+                ReDim fileData(resStream.Length - 1)
                 resStream.Read(fileData, 0, Int(resStream.Length))
                 Dim file1 As New IO.FileStream((UserProjectsFolder & "\Resources\Sounds\bonus.wav"), IO.FileMode.Create)
                 file1.Write(fileData, 0, fileData.Length)
@@ -235,7 +235,7 @@ Partial Module mdlFileAccess
             Catch
             End Try
             resStream = My.Resources.camera
-            ReDim fileData(resStream.Length)
+            ReDim fileData(resStream.Length - 1)
             resStream.Read(fileData, 0, Int(resStream.Length))
             Dim file2 As New IO.FileStream((UserProjectsFolder & "\Resources\Sounds\camera.wav"), IO.FileMode.Create)
             file2.Write(fileData, 0, fileData.Length)
@@ -243,7 +243,7 @@ Partial Module mdlFileAccess
             file2.Dispose()
             Try
                 resStream = My.Resources.car
-                ReDim fileData(resStream.Length)
+                ReDim fileData(resStream.Length - 1)
                 resStream.Read(fileData, 0, Int(resStream.Length))
                 Dim file8 As New IO.FileStream((UserProjectsFolder & "\Resources\Sounds\car.wav"), IO.FileMode.Create)
                 file8.Write(fileData, 0, fileData.Length)
@@ -253,7 +253,7 @@ Partial Module mdlFileAccess
             End Try
             Try
                 resStream = My.Resources.cash
-                ReDim fileData(resStream.Length)
+                ReDim fileData(resStream.Length - 1)
                 resStream.Read(fileData, 0, Int(resStream.Length))
                 Dim file9 As New IO.FileStream((UserProjectsFolder & "\Resources\Sounds\cash.wav"), IO.FileMode.Create)
                 file9.Write(fileData, 0, fileData.Length)
@@ -263,7 +263,7 @@ Partial Module mdlFileAccess
             End Try
             Try
                 resStream = My.Resources.cavalry
-                ReDim fileData(resStream.Length)
+                ReDim fileData(resStream.Length - 1)
                 resStream.Read(fileData, 0, Int(resStream.Length))
                 Dim file10 As New IO.FileStream((UserProjectsFolder & "\Resources\Sounds\cavalry.wav"), IO.FileMode.Create)
                 file10.Write(fileData, 0, fileData.Length)
@@ -273,7 +273,7 @@ Partial Module mdlFileAccess
             End Try
             Try
                 resStream = My.Resources.chimes
-                ReDim fileData(resStream.Length)
+                ReDim fileData(resStream.Length - 1)
                 resStream.Read(fileData, 0, Int(resStream.Length))
                 Dim file11 As New IO.FileStream((UserProjectsFolder & "\Resources\Sounds\chimes.wav"), IO.FileMode.Create)
                 file11.Write(fileData, 0, fileData.Length)
@@ -283,7 +283,7 @@ Partial Module mdlFileAccess
             End Try
             Try
                 resStream = My.Resources.creak
-                ReDim fileData(resStream.Length)
+                ReDim fileData(resStream.Length - 1)
                 resStream.Read(fileData, 0, Int(resStream.Length))
                 Dim file12 As New IO.FileStream((UserProjectsFolder & "\Resources\Sounds\creak.wav"), IO.FileMode.Create)
                 file12.Write(fileData, 0, fileData.Length)
@@ -293,7 +293,7 @@ Partial Module mdlFileAccess
             End Try
             Try
                 resStream = My.Resources.ding
-                ReDim fileData(resStream.Length)
+                ReDim fileData(resStream.Length - 1)
                 resStream.Read(fileData, 0, Int(resStream.Length))
                 Dim file13 As New IO.FileStream((UserProjectsFolder & "\Resources\Sounds\ding.wav"), IO.FileMode.Create)
                 file13.Write(fileData, 0, fileData.Length)
@@ -303,7 +303,7 @@ Partial Module mdlFileAccess
             End Try
             Try
                 resStream = My.Resources.doorbell
-                ReDim fileData(resStream.Length)
+                ReDim fileData(resStream.Length - 1)
                 resStream.Read(fileData, 0, Int(resStream.Length))
                 Dim file14 As New IO.FileStream((UserProjectsFolder & "\Resources\Sounds\doorbell.wav"), IO.FileMode.Create)
                 file14.Write(fileData, 0, fileData.Length)
@@ -313,7 +313,7 @@ Partial Module mdlFileAccess
             End Try
             Try
                 resStream = My.Resources.drive
-                ReDim fileData(resStream.Length)
+                ReDim fileData(resStream.Length - 1)
                 resStream.Read(fileData, 0, Int(resStream.Length))
                 Dim file15 As New IO.FileStream((UserProjectsFolder & "\Resources\Sounds\drive.wav"), IO.FileMode.Create)
                 file15.Write(fileData, 0, fileData.Length)
@@ -323,7 +323,7 @@ Partial Module mdlFileAccess
             End Try
             Try
                 resStream = My.Resources.doorbell
-                ReDim fileData(resStream.Length)
+                ReDim fileData(resStream.Length - 1)
                 resStream.Read(fileData, 0, Int(resStream.Length))
                 Dim file16 As New IO.FileStream((UserProjectsFolder & "\Resources\Sounds\doorbell.wav"), IO.FileMode.Create)
                 file16.Write(fileData, 0, fileData.Length)
@@ -333,7 +333,7 @@ Partial Module mdlFileAccess
             End Try
             Try
                 resStream = My.Resources.drum
-                ReDim fileData(resStream.Length)
+                ReDim fileData(resStream.Length - 1)
                 resStream.Read(fileData, 0, Int(resStream.Length))
                 Dim file17 As New IO.FileStream((UserProjectsFolder & "\Resources\Sounds\drum.wav"), IO.FileMode.Create)
                 file17.Write(fileData, 0, fileData.Length)
@@ -343,7 +343,7 @@ Partial Module mdlFileAccess
             End Try
             Try
                 resStream = My.Resources._end
-                ReDim fileData(resStream.Length)
+                ReDim fileData(resStream.Length - 1)
                 resStream.Read(fileData, 0, Int(resStream.Length))
                 Dim file18 As New IO.FileStream((UserProjectsFolder & "\Resources\Sounds\end.wav"), IO.FileMode.Create)
                 file18.Write(fileData, 0, fileData.Length)
@@ -353,7 +353,7 @@ Partial Module mdlFileAccess
             End Try
             Try
                 resStream = My.Resources.evilaff
-                ReDim fileData(resStream.Length)
+                ReDim fileData(resStream.Length - 1)
                 resStream.Read(fileData, 0, Int(resStream.Length))
                 Dim file19 As New IO.FileStream((UserProjectsFolder & "\Resources\Sounds\evilaff.wav"), IO.FileMode.Create)
                 file19.Write(fileData, 0, fileData.Length)
@@ -363,7 +363,7 @@ Partial Module mdlFileAccess
             End Try
             Try
                 resStream = My.Resources.explode
-                ReDim fileData(resStream.Length)
+                ReDim fileData(resStream.Length - 1)
                 resStream.Read(fileData, 0, Int(resStream.Length))
                 Dim file20 As New IO.FileStream((UserProjectsFolder & "\Resources\Sounds\explode.wav"), IO.FileMode.Create)
                 file20.Write(fileData, 0, fileData.Length)
@@ -373,7 +373,7 @@ Partial Module mdlFileAccess
             End Try
             Try
                 resStream = My.Resources.glass
-                ReDim fileData(resStream.Length)
+                ReDim fileData(resStream.Length - 1)
                 resStream.Read(fileData, 0, Int(resStream.Length))
                 Dim file21 As New IO.FileStream((UserProjectsFolder & "\Resources\Sounds\glass.wav"), IO.FileMode.Create)
                 file21.Write(fileData, 0, fileData.Length)
@@ -383,7 +383,7 @@ Partial Module mdlFileAccess
             End Try
             Try
                 resStream = My.Resources.gong
-                ReDim fileData(resStream.Length)
+                ReDim fileData(resStream.Length - 1)
                 resStream.Read(fileData, 0, Int(resStream.Length))
                 Dim file22 As New IO.FileStream((UserProjectsFolder & "\Resources\Sounds\gong.wav"), IO.FileMode.Create)
                 file22.Write(fileData, 0, fileData.Length)
@@ -393,7 +393,7 @@ Partial Module mdlFileAccess
             End Try
             Try
                 resStream = My.Resources.good
-                ReDim fileData(resStream.Length)
+                ReDim fileData(resStream.Length - 1)
                 resStream.Read(fileData, 0, Int(resStream.Length))
                 Dim file23 As New IO.FileStream((UserProjectsFolder & "\Resources\Sounds\good.wav"), IO.FileMode.Create)
                 file23.Write(fileData, 0, fileData.Length)
@@ -403,7 +403,7 @@ Partial Module mdlFileAccess
             End Try
             Try
                 resStream = My.Resources.gun
-                ReDim fileData(resStream.Length)
+                ReDim fileData(resStream.Length - 1)
                 resStream.Read(fileData, 0, Int(resStream.Length))
                 Dim file24 As New IO.FileStream((UserProjectsFolder & "\Resources\Sounds\gun.wav"), IO.FileMode.Create)
                 file24.Write(fileData, 0, fileData.Length)
@@ -413,7 +413,7 @@ Partial Module mdlFileAccess
             End Try
             Try
                 resStream = My.Resources.kiss
-                ReDim fileData(resStream.Length)
+                ReDim fileData(resStream.Length - 1)
                 resStream.Read(fileData, 0, Int(resStream.Length))
                 Dim file25 As New IO.FileStream((UserProjectsFolder & "\Resources\Sounds\kiss.wav"), IO.FileMode.Create)
                 file25.Write(fileData, 0, fileData.Length)
@@ -423,7 +423,7 @@ Partial Module mdlFileAccess
             End Try
             Try
                 resStream = My.Resources.luja
-                ReDim fileData(resStream.Length)
+                ReDim fileData(resStream.Length - 1)
                 resStream.Read(fileData, 0, Int(resStream.Length))
                 Dim file26 As New IO.FileStream((UserProjectsFolder & "\Resources\Sounds\luja.wav"), IO.FileMode.Create)
                 file26.Write(fileData, 0, fileData.Length)
@@ -433,7 +433,7 @@ Partial Module mdlFileAccess
             End Try
             Try
                 resStream = My.Resources.magun
-                ReDim fileData(resStream.Length)
+                ReDim fileData(resStream.Length - 1)
                 resStream.Read(fileData, 0, Int(resStream.Length))
                 Dim file27 As New IO.FileStream((UserProjectsFolder & "\Resources\Sounds\magun.wav"), IO.FileMode.Create)
                 file27.Write(fileData, 0, fileData.Length)
@@ -443,7 +443,7 @@ Partial Module mdlFileAccess
             End Try
             Try
                 resStream = My.Resources.moo
-                ReDim fileData(resStream.Length)
+                ReDim fileData(resStream.Length - 1)
                 resStream.Read(fileData, 0, Int(resStream.Length))
                 Dim file28 As New IO.FileStream((UserProjectsFolder & "\Resources\Sounds\moo.wav"), IO.FileMode.Create)
                 file28.Write(fileData, 0, fileData.Length)
@@ -453,7 +453,7 @@ Partial Module mdlFileAccess
             End Try
             Try
                 resStream = My.Resources.no
-                ReDim fileData(resStream.Length)
+                ReDim fileData(resStream.Length - 1)
                 resStream.Read(fileData, 0, Int(resStream.Length))
                 Dim file29 As New IO.FileStream((UserProjectsFolder & "\Resources\Sounds\no.wav"), IO.FileMode.Create)
                 file29.Write(fileData, 0, fileData.Length)
@@ -463,7 +463,7 @@ Partial Module mdlFileAccess
             End Try
             Try
                 resStream = My.Resources.phone
-                ReDim fileData(resStream.Length)
+                ReDim fileData(resStream.Length - 1)
                 resStream.Read(fileData, 0, Int(resStream.Length))
                 Dim file30 As New IO.FileStream((UserProjectsFolder & "\Resources\Sounds\phone.wav"), IO.FileMode.Create)
                 file30.Write(fileData, 0, fileData.Length)
@@ -473,7 +473,7 @@ Partial Module mdlFileAccess
             End Try
             Try
                 resStream = My.Resources.ringout
-                ReDim fileData(resStream.Length)
+                ReDim fileData(resStream.Length - 1)
                 resStream.Read(fileData, 0, Int(resStream.Length))
                 Dim file31 As New IO.FileStream((UserProjectsFolder & "\Resources\Sounds\ringout.wav"), IO.FileMode.Create)
                 file31.Write(fileData, 0, fileData.Length)
@@ -483,7 +483,7 @@ Partial Module mdlFileAccess
             End Try
             Try
                 resStream = My.Resources.scream
-                ReDim fileData(resStream.Length)
+                ReDim fileData(resStream.Length - 1)
                 resStream.Read(fileData, 0, Int(resStream.Length))
                 Dim file32 As New IO.FileStream((UserProjectsFolder & "\Resources\Sounds\scream.wav"), IO.FileMode.Create)
                 file32.Write(fileData, 0, fileData.Length)
@@ -493,7 +493,7 @@ Partial Module mdlFileAccess
             End Try
             Try
                 resStream = My.Resources.sheep
-                ReDim fileData(resStream.Length)
+                ReDim fileData(resStream.Length - 1)
                 resStream.Read(fileData, 0, Int(resStream.Length))
                 Dim file33 As New IO.FileStream((UserProjectsFolder & "\Resources\Sounds\sheep.wav"), IO.FileMode.Create)
                 file33.Write(fileData, 0, fileData.Length)
@@ -503,7 +503,7 @@ Partial Module mdlFileAccess
             End Try
             Try
                 resStream = My.Resources.snore
-                ReDim fileData(resStream.Length)
+                ReDim fileData(resStream.Length - 1)
                 resStream.Read(fileData, 0, Int(resStream.Length))
                 Dim file34 As New IO.FileStream((UserProjectsFolder & "\Resources\Sounds\snore.wav"), IO.FileMode.Create)
                 file34.Write(fileData, 0, fileData.Length)
@@ -513,7 +513,7 @@ Partial Module mdlFileAccess
             End Try
             Try
                 resStream = My.Resources.tt
-                ReDim fileData(resStream.Length)
+                ReDim fileData(resStream.Length - 1)
                 resStream.Read(fileData, 0, Int(resStream.Length))
                 Dim file35 As New IO.FileStream((UserProjectsFolder & "\Resources\Sounds\tt.wav"), IO.FileMode.Create)
                 file35.Write(fileData, 0, fileData.Length)
@@ -523,7 +523,7 @@ Partial Module mdlFileAccess
             End Try
             Try
                 resStream = My.Resources.whoosh
-                ReDim fileData(resStream.Length)
+                ReDim fileData(resStream.Length - 1)
                 resStream.Read(fileData, 0, Int(resStream.Length))
                 Dim file36 As New IO.FileStream((UserProjectsFolder & "\Resources\Sounds\whoosh.wav"), IO.FileMode.Create)
                 file36.Write(fileData, 0, fileData.Length)
@@ -533,7 +533,7 @@ Partial Module mdlFileAccess
             End Try
             Try
                 resStream = My.Resources.wow
-                ReDim fileData(resStream.Length)
+                ReDim fileData(resStream.Length - 1)
                 resStream.Read(fileData, 0, Int(resStream.Length))
                 Dim file37 As New IO.FileStream((UserProjectsFolder & "\Resources\Sounds\wow.wav"), IO.FileMode.Create)
                 file37.Write(fileData, 0, fileData.Length)
@@ -543,7 +543,7 @@ Partial Module mdlFileAccess
             End Try
             Try
                 resStream = My.Resources.zish
-                ReDim fileData(resStream.Length)
+                ReDim fileData(resStream.Length - 1)
                 resStream.Read(fileData, 0, Int(resStream.Length))
                 Dim file38 As New IO.FileStream((UserProjectsFolder & "\Resources\Sounds\zish.wav"), IO.FileMode.Create)
                 file38.Write(fileData, 0, fileData.Length)
@@ -555,9 +555,9 @@ Partial Module mdlFileAccess
             ' contain spaces and the .MCQUIZ extension.
             Try
                 resStream = My.Resources.Days
-                ReDim fileData(resStream.Length)
+                ReDim fileData(resStream.Length - 1)
                 resStream.Read(fileData, 0, Int(resStream.Length))
-                Dim file39 As New IO.FileStream((UserProjectsFolder & "\Days of the Week.MCQUIZ"), IO.FileMode.Create)
+                Dim file39 As New IO.FileStream((UserProjectsFolder & "\Days of the Week.MCQUIZ"), IO.FileMode.CreateNew)
                 file39.Write(fileData, 0, fileData.Length)
                 file39.Close()
                 file39.Dispose()
@@ -565,9 +565,9 @@ Partial Module mdlFileAccess
             End Try
             Try
                 resStream = My.Resources.Flags
-                ReDim fileData(resStream.Length)
+                ReDim fileData(resStream.Length - 1)
                 resStream.Read(fileData, 0, Int(resStream.Length))
-                Dim file40 As New IO.FileStream((UserProjectsFolder & "\Flags of the World.MCQUIZ"), IO.FileMode.Create)
+                Dim file40 As New IO.FileStream((UserProjectsFolder & "\Flags of the World.MCQUIZ"), IO.FileMode.CreateNew)
                 file40.Write(fileData, 0, fileData.Length)
                 file40.Close()
                 file40.Dispose()
@@ -575,9 +575,9 @@ Partial Module mdlFileAccess
             End Try
             Try
                 resStream = My.Resources.Prepositions
-                ReDim fileData(resStream.Length)
+                ReDim fileData(resStream.Length - 1)
                 resStream.Read(fileData, 0, Int(resStream.Length))
-                Dim file41 As New IO.FileStream((UserProjectsFolder & "\Prepositions.MCQUIZ"), IO.FileMode.Create)
+                Dim file41 As New IO.FileStream((UserProjectsFolder & "\Prepositions.MCQUIZ"), IO.FileMode.CreateNew)
                 file41.Write(fileData, 0, fileData.Length)
                 file41.Close()
                 file41.Dispose()
@@ -585,9 +585,9 @@ Partial Module mdlFileAccess
             End Try
             Try
                 resStream = My.Resources.Bible
-                ReDim fileData(resStream.Length)
+                ReDim fileData(resStream.Length - 1)
                 resStream.Read(fileData, 0, Int(resStream.Length))
-                Dim file42 As New IO.FileStream((UserProjectsFolder & "\The Bible.MCQUIZ"), IO.FileMode.Create)
+                Dim file42 As New IO.FileStream((UserProjectsFolder & "\The Bible.MCQUIZ"), IO.FileMode.CreateNew)
                 file42.Write(fileData, 0, fileData.Length)
                 file42.Close()
                 file42.Dispose()
@@ -595,9 +595,9 @@ Partial Module mdlFileAccess
             End Try
             Try
                 resStream = My.Resources.JamesBond
-                ReDim fileData(resStream.Length)
+                ReDim fileData(resStream.Length - 1)
                 resStream.Read(fileData, 0, Int(resStream.Length))
-                Dim file43 As New IO.FileStream((UserProjectsFolder & "\James Bond.MCQUIZ"), IO.FileMode.Create)
+                Dim file43 As New IO.FileStream((UserProjectsFolder & "\James Bond.MCQUIZ"), IO.FileMode.CreateNew)
                 file43.Write(fileData, 0, fileData.Length)
                 file43.Close()
                 file43.Dispose()
@@ -605,13 +605,12 @@ Partial Module mdlFileAccess
             End Try
             Dim infQR As New IO.FileInfo(sPath)
             Dim qrFiles() As String = IO.Directory.GetFiles(Application.StartupPath & "\QuizResources")
-            ' mc.mdb is replaced whole whenever the first-run copy runs, so any data stored in it
-            ' is reset at the same time.
+            ' mc.mdb is written only when missing, so the data stored in it survives a recopy.
             Try
                 resStream = My.Resources.mc
-                ReDim fileData(resStream.Length)
+                ReDim fileData(resStream.Length - 1)
                 resStream.Read(fileData, 0, Int(resStream.Length))
-                Dim file44 As New IO.FileStream((UserProjectsFolder & "\Resources\Database\mc.mdb"), IO.FileMode.Create)
+                Dim file44 As New IO.FileStream((UserProjectsFolder & "\Resources\Database\mc.mdb"), IO.FileMode.CreateNew)
                 file44.Write(fileData, 0, fileData.Length)
                 file44.Close()
                 file44.Dispose()
@@ -705,6 +704,7 @@ QuizResourceCirect:
             oFSO.CreateFolder(CommonApplicationFolder & "\Tornenor\language\bg")
             oFSO.CreateFolder(CommonApplicationFolder & "\Tornenor\language\de")
             oFSO.CreateFolder(CommonApplicationFolder & "\Tornenor\language\el")
+            oFSO.CreateFolder(CommonApplicationFolder & "\Tornenor\language\es")
             oFSO.CreateFolder(CommonApplicationFolder & "\Tornenor\language\nl")
             oFSO.CreateFolder(CommonApplicationFolder & "\Tornenor\language\pt")
             oFSO.CreateFolder(CommonApplicationFolder & "\Tornenor\language\cs")
@@ -723,6 +723,7 @@ QuizResourceCirect:
                 My.Computer.FileSystem.CreateDirectory(CommonApplicationFolder & "\Tornenor\language\bg")
                 My.Computer.FileSystem.CreateDirectory(CommonApplicationFolder & "\Tornenor\language\de")
                 My.Computer.FileSystem.CreateDirectory(CommonApplicationFolder & "\Tornenor\language\el")
+                My.Computer.FileSystem.CreateDirectory(CommonApplicationFolder & "\Tornenor\language\es")
                 My.Computer.FileSystem.CreateDirectory(CommonApplicationFolder & "\Tornenor\language\nl")
                 My.Computer.FileSystem.CreateDirectory(CommonApplicationFolder & "\Tornenor\language\pt")
                 My.Computer.FileSystem.CreateDirectory(CommonApplicationFolder & "\Tornenor\language\cs")
@@ -745,7 +746,7 @@ QuizResourceCirect:
             ' en and de ship both QResource.xml and Resource.xml. The other languages ship only
             ' QResource.xml.
             stream1 = My.Resources.QResourceen
-            ReDim data1(stream1.Length)
+            ReDim data1(stream1.Length - 1)
             stream1.Read(data1, 0, Int(stream1.Length))
             Dim file45 As New IO.FileStream((CommonApplicationFolder & "\Tornenor\language\en\QResource.xml"), IO.FileMode.Create)
             file45.Write(data1, 0, data1.Length)
@@ -755,7 +756,7 @@ QuizResourceCirect:
         End Try
         Try
             stream1 = My.Resources.Resourceen
-            ReDim data1(stream1.Length)
+            ReDim data1(stream1.Length - 1)
             stream1.Read(data1, 0, Int(stream1.Length))
             Dim file46 As New IO.FileStream((CommonApplicationFolder & "\Tornenor\language\en\Resource.xml"), IO.FileMode.Create)
             file46.Write(data1, 0, data1.Length)
@@ -765,7 +766,7 @@ QuizResourceCirect:
         End Try
         Try
             stream1 = My.Resources.QResourcede
-            ReDim data1(stream1.Length)
+            ReDim data1(stream1.Length - 1)
             stream1.Read(data1, 0, Int(stream1.Length))
             Dim file47 As New IO.FileStream((CommonApplicationFolder & "\Tornenor\language\de\QResource.xml"), IO.FileMode.Create)
             file47.Write(data1, 0, data1.Length)
@@ -775,7 +776,7 @@ QuizResourceCirect:
         End Try
         Try
             stream1 = My.Resources.Resourcede
-            ReDim data1(stream1.Length)
+            ReDim data1(stream1.Length - 1)
             stream1.Read(data1, 0, Int(stream1.Length))
             Dim file48 As New IO.FileStream((CommonApplicationFolder & "\Tornenor\language\de\Resource.xml"), IO.FileMode.Create)
             file48.Write(data1, 0, data1.Length)
@@ -785,7 +786,7 @@ QuizResourceCirect:
         End Try
         Try
             stream1 = My.Resources.QResourcebg
-            ReDim data1(stream1.Length)
+            ReDim data1(stream1.Length - 1)
             stream1.Read(data1, 0, Int(stream1.Length))
             Dim file49 As New IO.FileStream((CommonApplicationFolder & "\Tornenor\language\bg\QResource.xml"), IO.FileMode.Create)
             file49.Write(data1, 0, data1.Length)
@@ -795,7 +796,7 @@ QuizResourceCirect:
         End Try
         Try
             stream1 = My.Resources.QResourceel
-            ReDim data1(stream1.Length)
+            ReDim data1(stream1.Length - 1)
             stream1.Read(data1, 0, Int(stream1.Length))
             Dim file50 As New IO.FileStream((CommonApplicationFolder & "\Tornenor\language\el\QResource.xml"), IO.FileMode.Create)
             file50.Write(data1, 0, data1.Length)
@@ -805,7 +806,7 @@ QuizResourceCirect:
         End Try
         Try
             stream1 = My.Resources.QResourcees
-            ReDim data1(stream1.Length)
+            ReDim data1(stream1.Length - 1)
             stream1.Read(data1, 0, Int(stream1.Length))
             Dim file51 As New IO.FileStream((CommonApplicationFolder & "\Tornenor\language\es\QResource.xml"), IO.FileMode.Create)
             file51.Write(data1, 0, data1.Length)
@@ -815,7 +816,7 @@ QuizResourceCirect:
         End Try
         Try
             stream1 = My.Resources.QResourcenl
-            ReDim data1(stream1.Length)
+            ReDim data1(stream1.Length - 1)
             stream1.Read(data1, 0, Int(stream1.Length))
             Dim file52 As New IO.FileStream((CommonApplicationFolder & "\Tornenor\language\nl\QResource.xml"), IO.FileMode.Create)
             file52.Write(data1, 0, data1.Length)
@@ -825,7 +826,7 @@ QuizResourceCirect:
         End Try
         Try
             stream1 = My.Resources.QResourcept
-            ReDim data1(stream1.Length)
+            ReDim data1(stream1.Length - 1)
             stream1.Read(data1, 0, Int(stream1.Length))
             Dim file53 As New IO.FileStream((CommonApplicationFolder & "\Tornenor\language\pt\QResource.xml"), IO.FileMode.Create)
             file53.Write(data1, 0, data1.Length)
@@ -835,7 +836,7 @@ QuizResourceCirect:
         End Try
         Try
             stream1 = My.Resources.QResourcecs
-            ReDim data1(stream1.Length)
+            ReDim data1(stream1.Length - 1)
             stream1.Read(data1, 0, Int(stream1.Length))
             Dim file54 As New IO.FileStream((CommonApplicationFolder & "\Tornenor\language\cs\QResource.xml"), IO.FileMode.Create)
             file54.Write(data1, 0, data1.Length)
@@ -845,7 +846,7 @@ QuizResourceCirect:
         End Try
         Try
             stream1 = My.Resources.QResourcetr
-            ReDim data1(stream1.Length)
+            ReDim data1(stream1.Length - 1)
             stream1.Read(data1, 0, Int(stream1.Length))
             Dim file55 As New IO.FileStream((CommonApplicationFolder & "\Tornenor\language\tr\QResource.xml"), IO.FileMode.Create)
             file55.Write(data1, 0, data1.Length)
@@ -855,7 +856,7 @@ QuizResourceCirect:
         End Try
         Try
             stream1 = My.Resources.QResourcefr
-            ReDim data1(stream1.Length)
+            ReDim data1(stream1.Length - 1)
             stream1.Read(data1, 0, Int(stream1.Length))
             Dim file56 As New IO.FileStream((CommonApplicationFolder & "\Tornenor\language\fr\QResource.xml"), IO.FileMode.Create)
             file56.Write(data1, 0, data1.Length)
@@ -867,7 +868,7 @@ QuizResourceCirect:
         ' subfolder.
         Try
             stream1 = My.Resources.CorrectAnswer
-            ReDim data1(stream1.Length)
+            ReDim data1(stream1.Length - 1)
             stream1.Read(data1, 0, Int(stream1.Length))
             Dim file57 As New IO.FileStream((CommonApplicationFolder & "\Tornenor\List\CorrectAnswer.mc"), IO.FileMode.Create)
             file57.Write(data1, 0, data1.Length)
@@ -877,7 +878,7 @@ QuizResourceCirect:
         End Try
         Try
             stream1 = My.Resources.QuizTypeNames1
-            ReDim data1(stream1.Length)
+            ReDim data1(stream1.Length - 1)
             stream1.Read(data1, 0, Int(stream1.Length))
             Dim file58 As New IO.FileStream((CommonApplicationFolder & "\Tornenor\List\QuizTypeNames.mc"), IO.FileMode.Create)
             file58.Write(data1, 0, data1.Length)
@@ -887,7 +888,7 @@ QuizResourceCirect:
         End Try
         Try
             stream1 = My.Resources.Reserve2
-            ReDim data1(stream1.Length)
+            ReDim data1(stream1.Length - 1)
             stream1.Read(data1, 0, Int(stream1.Length))
             Dim file59 As New IO.FileStream((CommonApplicationFolder & "\Tornenor\List\Reserve2.mc"), IO.FileMode.Create)
             file59.Write(data1, 0, data1.Length)
@@ -916,6 +917,7 @@ LanguageCirect:
                 oFSO.CreateFolder((Application.StartupPath & "\QuizResources\language\bg"))
                 oFSO.CreateFolder((Application.StartupPath & "\QuizResources\language\de"))
                 oFSO.CreateFolder((Application.StartupPath & "\QuizResources\language\el"))
+                oFSO.CreateFolder((Application.StartupPath & "\QuizResources\language\es"))
                 oFSO.CreateFolder((Application.StartupPath & "\QuizResources\language\nl"))
                 oFSO.CreateFolder((Application.StartupPath & "\QuizResources\language\pt"))
                 oFSO.CreateFolder((Application.StartupPath & "\QuizResources\language\cs"))
@@ -936,6 +938,7 @@ LanguageCirect:
                     My.Computer.FileSystem.CreateDirectory(Application.StartupPath & "\QuizResources\language\bg")
                     My.Computer.FileSystem.CreateDirectory(Application.StartupPath & "\QuizResources\language\de")
                     My.Computer.FileSystem.CreateDirectory(Application.StartupPath & "\QuizResources\language\el")
+                    My.Computer.FileSystem.CreateDirectory(Application.StartupPath & "\QuizResources\language\es")
                     My.Computer.FileSystem.CreateDirectory(Application.StartupPath & "\QuizResources\language\nl")
                     My.Computer.FileSystem.CreateDirectory(Application.StartupPath & "\QuizResources\language\pt")
                     My.Computer.FileSystem.CreateDirectory(Application.StartupPath & "\QuizResources\language\cs")
@@ -951,7 +954,7 @@ LanguageCirect:
             ' program folder with identical relative paths.
             Try
                 stream1 = My.Resources.QResourceen
-                ReDim data1(stream1.Length)
+                ReDim data1(stream1.Length - 1)
                 stream1.Read(data1, 0, Int(stream1.Length))
                 Dim file60 As New IO.FileStream((Application.StartupPath & "\QuizResources\language\en\QResource.xml"), IO.FileMode.Create)
                 file60.Write(data1, 0, data1.Length)
@@ -961,7 +964,7 @@ LanguageCirect:
             End Try
             Try
                 stream1 = My.Resources.Resourceen
-                ReDim data1(stream1.Length)
+                ReDim data1(stream1.Length - 1)
                 stream1.Read(data1, 0, Int(stream1.Length))
                 Dim file61 As New IO.FileStream((Application.StartupPath & "\QuizResources\language\en\Resource.xml"), IO.FileMode.Create)
                 file61.Write(data1, 0, data1.Length)
@@ -971,7 +974,7 @@ LanguageCirect:
             End Try
             Try
                 stream1 = My.Resources.QResourcede
-                ReDim data1(stream1.Length)
+                ReDim data1(stream1.Length - 1)
                 stream1.Read(data1, 0, Int(stream1.Length))
                 Dim file62 As New IO.FileStream((Application.StartupPath & "\QuizResources\language\de\QResource.xml"), IO.FileMode.Create)
                 file62.Write(data1, 0, data1.Length)
@@ -981,7 +984,7 @@ LanguageCirect:
             End Try
             Try
                 stream1 = My.Resources.Resourcede
-                ReDim data1(stream1.Length)
+                ReDim data1(stream1.Length - 1)
                 stream1.Read(data1, 0, Int(stream1.Length))
                 Dim file63 As New IO.FileStream((Application.StartupPath & "\QuizResources\language\de\Resource.xml"), IO.FileMode.Create)
                 file63.Write(data1, 0, data1.Length)
@@ -991,7 +994,7 @@ LanguageCirect:
             End Try
             Try
                 stream1 = My.Resources.QResourcebg
-                ReDim data1(stream1.Length)
+                ReDim data1(stream1.Length - 1)
                 stream1.Read(data1, 0, Int(stream1.Length))
                 Dim file64 As New IO.FileStream((Application.StartupPath & "\QuizResources\language\bg\QResource.xml"), IO.FileMode.Create)
                 file64.Write(data1, 0, data1.Length)
@@ -1001,7 +1004,7 @@ LanguageCirect:
             End Try
             Try
                 stream1 = My.Resources.QResourceel
-                ReDim data1(stream1.Length)
+                ReDim data1(stream1.Length - 1)
                 stream1.Read(data1, 0, Int(stream1.Length))
                 Dim file65 As New IO.FileStream((Application.StartupPath & "\QuizResources\language\el\QResource.xml"), IO.FileMode.Create)
                 file65.Write(data1, 0, data1.Length)
@@ -1011,7 +1014,7 @@ LanguageCirect:
             End Try
             Try
                 stream1 = My.Resources.QResourcees
-                ReDim data1(stream1.Length)
+                ReDim data1(stream1.Length - 1)
                 stream1.Read(data1, 0, Int(stream1.Length))
                 Dim file66 As New IO.FileStream((Application.StartupPath & "\QuizResources\language\es\QResource.xml"), IO.FileMode.Create)
                 file66.Write(data1, 0, data1.Length)
@@ -1021,7 +1024,7 @@ LanguageCirect:
             End Try
             Try
                 stream1 = My.Resources.QResourcenl
-                ReDim data1(stream1.Length)
+                ReDim data1(stream1.Length - 1)
                 stream1.Read(data1, 0, Int(stream1.Length))
                 Dim file67 As New IO.FileStream((Application.StartupPath & "\QuizResources\language\nl\QResource.xml"), IO.FileMode.Create)
                 file67.Write(data1, 0, data1.Length)
@@ -1031,7 +1034,7 @@ LanguageCirect:
             End Try
             Try
                 stream1 = My.Resources.QResourcept
-                ReDim data1(stream1.Length)
+                ReDim data1(stream1.Length - 1)
                 stream1.Read(data1, 0, Int(stream1.Length))
                 Dim file68 As New IO.FileStream((Application.StartupPath & "\QuizResources\language\pt\QResource.xml"), IO.FileMode.Create)
                 file68.Write(data1, 0, data1.Length)
@@ -1041,7 +1044,7 @@ LanguageCirect:
             End Try
             Try
                 stream1 = My.Resources.QResourcecs
-                ReDim data1(stream1.Length)
+                ReDim data1(stream1.Length - 1)
                 stream1.Read(data1, 0, Int(stream1.Length))
                 Dim file69 As New IO.FileStream((Application.StartupPath & "\QuizResources\language\cs\QResource.xml"), IO.FileMode.Create)
                 file69.Write(data1, 0, data1.Length)
@@ -1051,7 +1054,7 @@ LanguageCirect:
             End Try
             Try
                 stream1 = My.Resources.QResourcetr
-                ReDim data1(stream1.Length)
+                ReDim data1(stream1.Length - 1)
                 stream1.Read(data1, 0, Int(stream1.Length))
                 Dim file70 As New IO.FileStream((Application.StartupPath & "\QuizResources\language\tr\QResource.xml"), IO.FileMode.Create)
                 file70.Write(data1, 0, data1.Length)
@@ -1061,7 +1064,7 @@ LanguageCirect:
             End Try
             Try
                 stream1 = My.Resources.QResourcefr
-                ReDim data1(stream1.Length)
+                ReDim data1(stream1.Length - 1)
                 stream1.Read(data1, 0, Int(stream1.Length))
                 Dim file71 As New IO.FileStream((Application.StartupPath & "\QuizResources\language\fr\QResource.xml"), IO.FileMode.Create)
                 file71.Write(data1, 0, data1.Length)
@@ -1071,7 +1074,7 @@ LanguageCirect:
             End Try
             Try
                 stream1 = My.Resources.CorrectAnswer
-                ReDim data1(stream1.Length)
+                ReDim data1(stream1.Length - 1)
                 stream1.Read(data1, 0, Int(stream1.Length))
                 Dim file72 As New IO.FileStream((Application.StartupPath & "\QuizResources\List\CorrectAnswer.mc"), IO.FileMode.Create)
                 file72.Write(data1, 0, data1.Length)
@@ -1081,7 +1084,7 @@ LanguageCirect:
             End Try
             Try
                 stream1 = My.Resources.QuizTypeNames1
-                ReDim data1(stream1.Length)
+                ReDim data1(stream1.Length - 1)
                 stream1.Read(data1, 0, Int(stream1.Length))
                 Dim file73 As New IO.FileStream((Application.StartupPath & "\QuizResources\List\QuizTypeNames.mc"), IO.FileMode.Create)
                 file73.Write(data1, 0, data1.Length)
@@ -1091,7 +1094,7 @@ LanguageCirect:
             End Try
             Try
                 stream1 = My.Resources.Reserve2
-                ReDim data1(stream1.Length)
+                ReDim data1(stream1.Length - 1)
                 stream1.Read(data1, 0, Int(stream1.Length))
                 Dim file74 As New IO.FileStream((Application.StartupPath & "\QuizResources\List\Reserve2.mc"), IO.FileMode.Create)
                 file74.Write(data1, 0, data1.Length)

@@ -377,14 +377,16 @@ Partial Module mdlFileAccess
         If Not (InStr(bitmapName, "bkground") = 0 Or customImage) AndAlso InStr(bitmapName, "bkgroundx") = 0 Then
             ' The save runs only when the name contains "bkground", customImage is False and the
             ' name does not contain "bkgroundx". Any save error, such as a missing Images folder,
-            ' is swallowed and no file is written.
+            ' is swallowed, no file is written and the function returns False.
             Try
                 ' Save with a path alone writes the bitmap in its own format. The extension in
                 ' bitmapName does not choose the format.
                 IMAGE.Save(ImagePath(UserProjectsFolder & "\Resources\Images\" & bitmapName))
+                TransferResourceFile = True
             Catch
             End Try
         End If
+        IMAGE.Dispose()
 
     End Function
 End Module

@@ -336,7 +336,7 @@ Partial Module mdlFileAccess
             ' tt.wav is written on every start, and FileMode.Create truncates any existing file,
             ' so changes to it do not survive. Errors such as a locked file are ignored.
             Strm = My.Resources.tt
-            ReDim bytes(Strm.Length)
+            ReDim bytes(Strm.Length - 1)
             Strm.Read(bytes, 0, Int(Strm.Length))
             Dim fstream As New FileStream(UserProjectsFolder & "\Resources\Sounds\tt.wav", FileMode.Create)
             fstream.Write(bytes, 0, bytes.Length)
@@ -371,7 +371,7 @@ Partial Module mdlFileAccess
             End If
             Try
                 Strm = My.Resources.Flags
-                ReDim bytes(Strm.Length)
+                ReDim bytes(Strm.Length - 1)
                 Strm.Read(bytes, 0, Int(Strm.Length))
                 Dim fstr As New FileStream(UserProjectsFolder & "\Flags of the World.MCQUIZ", FileMode.Create)
                 fstr.Write(bytes, 0, bytes.Length)
@@ -411,6 +411,7 @@ Partial Module mdlFileAccess
             FSO.CreateFolder(CommonApplicationFolder & "\Tornenor\language\bg")
             FSO.CreateFolder(CommonApplicationFolder & "\Tornenor\language\de")
             FSO.CreateFolder(CommonApplicationFolder & "\Tornenor\language\el")
+            FSO.CreateFolder(CommonApplicationFolder & "\Tornenor\language\es")
             FSO.CreateFolder(CommonApplicationFolder & "\Tornenor\language\nl")
             FSO.CreateFolder(CommonApplicationFolder & "\Tornenor\language\pt")
             FSO.CreateFolder(CommonApplicationFolder & "\Tornenor\language\cs")
@@ -434,6 +435,7 @@ Partial Module mdlFileAccess
                 My.Computer.FileSystem.CreateDirectory(CommonApplicationFolder & "\Tornenor\language\bg")
                 My.Computer.FileSystem.CreateDirectory(CommonApplicationFolder & "\Tornenor\language\de")
                 My.Computer.FileSystem.CreateDirectory(CommonApplicationFolder & "\Tornenor\language\el")
+                My.Computer.FileSystem.CreateDirectory(CommonApplicationFolder & "\Tornenor\language\es")
                 My.Computer.FileSystem.CreateDirectory(CommonApplicationFolder & "\Tornenor\language\nl")
                 My.Computer.FileSystem.CreateDirectory(CommonApplicationFolder & "\Tornenor\language\pt")
                 My.Computer.FileSystem.CreateDirectory(CommonApplicationFolder & "\Tornenor\language\cs")
@@ -453,7 +455,7 @@ Partial Module mdlFileAccess
         ' FileMode.Create overwrites any existing file.
         Try
             Strm = My.Resources.QResourceen
-            ReDim bytes(Strm.Length)
+            ReDim bytes(Strm.Length - 1)
             Strm.Read(bytes, 0, Int(Strm.Length))
             Dim fstream As New FileStream(CommonApplicationFolder & "\Tornenor\language\en\QResource.xml", FileMode.Create)
             fstream.Write(bytes, 0, bytes.Length)
@@ -464,7 +466,7 @@ Partial Module mdlFileAccess
         Try
             ' Only en and de also get a Resource.xml. The other languages get QResource.xml alone.
             Strm = My.Resources.Resourceen
-            ReDim bytes(Strm.Length)
+            ReDim bytes(Strm.Length - 1)
             Strm.Read(bytes, 0, Int(Strm.Length))
             Dim fstream As New FileStream(CommonApplicationFolder & "\Tornenor\language\en\Resource.xml", FileMode.Create)
             fstream.Write(bytes, 0, bytes.Length)
@@ -475,7 +477,7 @@ Partial Module mdlFileAccess
         'de
         Try
             Strm = My.Resources.QResourcede
-            ReDim bytes(Strm.Length)
+            ReDim bytes(Strm.Length - 1)
             Strm.Read(bytes, 0, Int(Strm.Length))
             Dim fstream As New FileStream(CommonApplicationFolder & "\Tornenor\language\de\QResource.xml", FileMode.Create)
             fstream.Write(bytes, 0, bytes.Length)
@@ -485,7 +487,7 @@ Partial Module mdlFileAccess
         End Try
         Try
             Strm = My.Resources.Resourcede
-            ReDim bytes(Strm.Length)
+            ReDim bytes(Strm.Length - 1)
             Strm.Read(bytes, 0, Int(Strm.Length))
             Dim fstream As New FileStream(CommonApplicationFolder & "\Tornenor\language\de\Resource.xml", FileMode.Create)
             fstream.Write(bytes, 0, bytes.Length)
@@ -496,7 +498,7 @@ Partial Module mdlFileAccess
         'Bulgarian QResourcebg
         Try
             Strm = My.Resources.QResourcebg
-            ReDim bytes(Strm.Length)
+            ReDim bytes(Strm.Length - 1)
             Strm.Read(bytes, 0, Int(Strm.Length))
             Dim fstream As New FileStream(CommonApplicationFolder & "\Tornenor\language\bg\QResource.xml", FileMode.Create)
             fstream.Write(bytes, 0, bytes.Length)
@@ -508,7 +510,7 @@ Partial Module mdlFileAccess
         'el
         Try
             Strm = My.Resources.QResourceel
-            ReDim bytes(Strm.Length)
+            ReDim bytes(Strm.Length - 1)
             Strm.Read(bytes, 0, Int(Strm.Length))
             Dim fstream As New FileStream(CommonApplicationFolder & "\Tornenor\language\el\QResource.xml", FileMode.Create)
             fstream.Write(bytes, 0, bytes.Length)
@@ -519,7 +521,7 @@ Partial Module mdlFileAccess
         'es
         Try
             Strm = My.Resources.QResourcees
-            ReDim bytes(Strm.Length)
+            ReDim bytes(Strm.Length - 1)
             Strm.Read(bytes, 0, Int(Strm.Length))
             Dim fstream As New FileStream(CommonApplicationFolder & "\Tornenor\language\es\QResource.xml", FileMode.Create)
             fstream.Write(bytes, 0, bytes.Length)
@@ -530,7 +532,7 @@ Partial Module mdlFileAccess
         'nl
         Try
             Strm = My.Resources.QResourcenl
-            ReDim bytes(Strm.Length)
+            ReDim bytes(Strm.Length - 1)
             Strm.Read(bytes, 0, Int(Strm.Length))
             Dim fstream As New FileStream(CommonApplicationFolder & "\Tornenor\language\nl\QResource.xml", FileMode.Create)
             fstream.Write(bytes, 0, bytes.Length)
@@ -541,7 +543,7 @@ Partial Module mdlFileAccess
         'pt
         Try
             Strm = My.Resources.QResourcept
-            ReDim bytes(Strm.Length)
+            ReDim bytes(Strm.Length - 1)
             Strm.Read(bytes, 0, Int(Strm.Length))
             Dim fstream As New FileStream(CommonApplicationFolder & "\Tornenor\language\pt\QResource.xml", FileMode.Create)
             fstream.Write(bytes, 0, bytes.Length)
@@ -552,7 +554,7 @@ Partial Module mdlFileAccess
         'cs
         Try
             Strm = My.Resources.QResourcecs
-            ReDim bytes(Strm.Length)
+            ReDim bytes(Strm.Length - 1)
             Strm.Read(bytes, 0, Int(Strm.Length))
             Dim fstream As New FileStream(CommonApplicationFolder & "\Tornenor\language\cs\QResource.xml", FileMode.Create)
             fstream.Write(bytes, 0, bytes.Length)
@@ -564,7 +566,7 @@ Partial Module mdlFileAccess
         'tr
         Try
             Strm = My.Resources.QResourcetr
-            ReDim bytes(Strm.Length)
+            ReDim bytes(Strm.Length - 1)
             Strm.Read(bytes, 0, Int(Strm.Length))
             Dim fstream As New FileStream(CommonApplicationFolder & "\Tornenor\language\tr\QResource.xml", FileMode.Create)
             fstream.Write(bytes, 0, bytes.Length)
@@ -574,7 +576,7 @@ Partial Module mdlFileAccess
         End Try
         Try
             Strm = My.Resources.QResourcefr
-            ReDim bytes(Strm.Length)
+            ReDim bytes(Strm.Length - 1)
             Strm.Read(bytes, 0, Int(Strm.Length))
             Dim fstream As New FileStream(CommonApplicationFolder & "\Tornenor\language\fr\QResource.xml", FileMode.Create)
             fstream.Write(bytes, 0, bytes.Length)
@@ -588,7 +590,7 @@ Partial Module mdlFileAccess
             ' The list files go to the List folder with an .mc extension, using the same
             ' extraction pattern as the language files.
             Strm = My.Resources.CorrectAnswer
-            ReDim bytes(Strm.Length)
+            ReDim bytes(Strm.Length - 1)
             Strm.Read(bytes, 0, Int(Strm.Length))
             Dim fstream As New FileStream(CommonApplicationFolder & "\Tornenor\List\CorrectAnswer.mc", FileMode.Create)
             fstream.Write(bytes, 0, bytes.Length)
@@ -599,7 +601,7 @@ Partial Module mdlFileAccess
         'QuizTypeNames
         Try
             Strm = My.Resources.QuizTypeNames1
-            ReDim bytes(Strm.Length)
+            ReDim bytes(Strm.Length - 1)
             Strm.Read(bytes, 0, Int(Strm.Length))
             Dim fstream As New FileStream(CommonApplicationFolder & "\Tornenor\List\QuizTypeNames.mc", FileMode.Create)
             fstream.Write(bytes, 0, bytes.Length)
@@ -611,7 +613,7 @@ Partial Module mdlFileAccess
         'reserve2
         Try
             Strm = My.Resources.Reserve2
-            ReDim bytes(Strm.Length)
+            ReDim bytes(Strm.Length - 1)
             Strm.Read(bytes, 0, Int(Strm.Length))
             Dim fstream As New FileStream(CommonApplicationFolder & "\Tornenor\List\Reserve2.mc", FileMode.Create)
             fstream.Write(bytes, 0, bytes.Length)
@@ -647,6 +649,7 @@ SkipLanguage:
             FSO.CreateFolder(System.Windows.Forms.Application.StartupPath & "\QuizResources\language\bg")
             FSO.CreateFolder(System.Windows.Forms.Application.StartupPath & "\QuizResources\language\de")
             FSO.CreateFolder(System.Windows.Forms.Application.StartupPath & "\QuizResources\language\el")
+            FSO.CreateFolder(System.Windows.Forms.Application.StartupPath & "\QuizResources\language\es")
             FSO.CreateFolder(System.Windows.Forms.Application.StartupPath & "\QuizResources\language\nl")
             FSO.CreateFolder(System.Windows.Forms.Application.StartupPath & "\QuizResources\language\pt")
             FSO.CreateFolder(System.Windows.Forms.Application.StartupPath & "\QuizResources\language\cs")
@@ -667,6 +670,7 @@ SkipLanguage:
                 My.Computer.FileSystem.CreateDirectory(System.Windows.Forms.Application.StartupPath & "\QuizResources\language\bg")
                 My.Computer.FileSystem.CreateDirectory(System.Windows.Forms.Application.StartupPath & "\QuizResources\language\de")
                 My.Computer.FileSystem.CreateDirectory(System.Windows.Forms.Application.StartupPath & "\QuizResources\language\el")
+                My.Computer.FileSystem.CreateDirectory(System.Windows.Forms.Application.StartupPath & "\QuizResources\language\es")
                 My.Computer.FileSystem.CreateDirectory(System.Windows.Forms.Application.StartupPath & "\QuizResources\language\nl")
                 My.Computer.FileSystem.CreateDirectory(System.Windows.Forms.Application.StartupPath & "\QuizResources\language\pt")
                 My.Computer.FileSystem.CreateDirectory(System.Windows.Forms.Application.StartupPath & "\QuizResources\language\cs")
@@ -684,7 +688,7 @@ SkipLanguage:
         ' entry here to reach the earlier systems.
         Try
             Strm = My.Resources.QResourceen
-            ReDim bytes(Strm.Length)
+            ReDim bytes(Strm.Length - 1)
             Strm.Read(bytes, 0, Int(Strm.Length))
             Dim fstream As New FileStream(System.Windows.Forms.Application.StartupPath & "\QuizResources\language\en\QResource.xml", FileMode.Create)
             fstream.Write(bytes, 0, bytes.Length)
@@ -694,7 +698,7 @@ SkipLanguage:
         End Try
         Try
             Strm = My.Resources.Resourceen
-            ReDim bytes(Strm.Length)
+            ReDim bytes(Strm.Length - 1)
             Strm.Read(bytes, 0, Int(Strm.Length))
             Dim fstream As New FileStream(System.Windows.Forms.Application.StartupPath & "\QuizResources\language\en\Resource.xml", FileMode.Create)
             fstream.Write(bytes, 0, bytes.Length)
@@ -705,7 +709,7 @@ SkipLanguage:
         'de
         Try
             Strm = My.Resources.QResourcede
-            ReDim bytes(Strm.Length)
+            ReDim bytes(Strm.Length - 1)
             Strm.Read(bytes, 0, Int(Strm.Length))
             Dim fstream As New FileStream(System.Windows.Forms.Application.StartupPath & "\QuizResources\language\de\QResource.xml", FileMode.Create)
             fstream.Write(bytes, 0, bytes.Length)
@@ -715,7 +719,7 @@ SkipLanguage:
         End Try
         Try
             Strm = My.Resources.Resourcede
-            ReDim bytes(Strm.Length)
+            ReDim bytes(Strm.Length - 1)
             Strm.Read(bytes, 0, Int(Strm.Length))
             Dim fstream As New FileStream(System.Windows.Forms.Application.StartupPath & "\QuizResources\language\de\Resource.xml", FileMode.Create)
             fstream.Write(bytes, 0, bytes.Length)
@@ -727,7 +731,7 @@ SkipLanguage:
         'Bulgarian QResourcebg
         Try
             Strm = My.Resources.QResourcebg
-            ReDim bytes(Strm.Length)
+            ReDim bytes(Strm.Length - 1)
             Strm.Read(bytes, 0, Int(Strm.Length))
             Dim fstream As New FileStream(System.Windows.Forms.Application.StartupPath & "\QuizResources\language\bg\QResource.xml", FileMode.Create)
             fstream.Write(bytes, 0, bytes.Length)
@@ -739,7 +743,7 @@ SkipLanguage:
         'el
         Try
             Strm = My.Resources.QResourceel
-            ReDim bytes(Strm.Length)
+            ReDim bytes(Strm.Length - 1)
             Strm.Read(bytes, 0, Int(Strm.Length))
             Dim fstream As New FileStream(System.Windows.Forms.Application.StartupPath & "\QuizResources\language\el\QResource.xml", FileMode.Create)
             fstream.Write(bytes, 0, bytes.Length)
@@ -750,7 +754,7 @@ SkipLanguage:
         'es
         Try
             Strm = My.Resources.QResourcees
-            ReDim bytes(Strm.Length)
+            ReDim bytes(Strm.Length - 1)
             Strm.Read(bytes, 0, Int(Strm.Length))
             Dim fstream As New FileStream(System.Windows.Forms.Application.StartupPath & "\QuizResources\language\es\QResource.xml", FileMode.Create)
             fstream.Write(bytes, 0, bytes.Length)
@@ -761,7 +765,7 @@ SkipLanguage:
         'nl
         Try
             Strm = My.Resources.QResourcenl
-            ReDim bytes(Strm.Length)
+            ReDim bytes(Strm.Length - 1)
             Strm.Read(bytes, 0, Int(Strm.Length))
             Dim fstream As New FileStream(System.Windows.Forms.Application.StartupPath & "\QuizResources\language\nl\QResource.xml", FileMode.Create)
             fstream.Write(bytes, 0, bytes.Length)
@@ -772,7 +776,7 @@ SkipLanguage:
         'pt
         Try
             Strm = My.Resources.QResourcept
-            ReDim bytes(Strm.Length)
+            ReDim bytes(Strm.Length - 1)
             Strm.Read(bytes, 0, Int(Strm.Length))
             Dim fstream As New FileStream(System.Windows.Forms.Application.StartupPath & "\QuizResources\language\pt\QResource.xml", FileMode.Create)
             fstream.Write(bytes, 0, bytes.Length)
@@ -783,7 +787,7 @@ SkipLanguage:
         'cs
         Try
             Strm = My.Resources.QResourcecs
-            ReDim bytes(Strm.Length)
+            ReDim bytes(Strm.Length - 1)
             Strm.Read(bytes, 0, Int(Strm.Length))
             Dim fstream As New FileStream(System.Windows.Forms.Application.StartupPath & "\QuizResources\language\cs\QResource.xml", FileMode.Create)
             fstream.Write(bytes, 0, bytes.Length)
@@ -795,7 +799,7 @@ SkipLanguage:
         'tr
         Try
             Strm = My.Resources.QResourcetr
-            ReDim bytes(Strm.Length)
+            ReDim bytes(Strm.Length - 1)
             Strm.Read(bytes, 0, Int(Strm.Length))
             Dim fstream As New FileStream(System.Windows.Forms.Application.StartupPath & "\QuizResources\language\tr\QResource.xml", FileMode.Create)
             fstream.Write(bytes, 0, bytes.Length)
@@ -806,7 +810,7 @@ SkipLanguage:
         'fr
         Try
             Strm = My.Resources.QResourcefr
-            ReDim bytes(Strm.Length)
+            ReDim bytes(Strm.Length - 1)
             Strm.Read(bytes, 0, Int(Strm.Length))
             Dim fstream As New FileStream(System.Windows.Forms.Application.StartupPath & "\QuizResources\language\fr\QResource.xml", FileMode.Create)
             fstream.Write(bytes, 0, bytes.Length)
@@ -817,7 +821,7 @@ SkipLanguage:
         'CorrectAnswer 
         Try
             Strm = My.Resources.CorrectAnswer
-            ReDim bytes(Strm.Length)
+            ReDim bytes(Strm.Length - 1)
             Strm.Read(bytes, 0, Int(Strm.Length))
             Dim fstream As New FileStream(System.Windows.Forms.Application.StartupPath & "\QuizResources\List\CorrectAnswer.mc", FileMode.Create)
             fstream.Write(bytes, 0, bytes.Length)
@@ -828,7 +832,7 @@ SkipLanguage:
         'QuizTypeNames
         Try
             Strm = My.Resources.QuizTypeNames1
-            ReDim bytes(Strm.Length)
+            ReDim bytes(Strm.Length - 1)
             Strm.Read(bytes, 0, Int(Strm.Length))
             Dim fstream As New FileStream(System.Windows.Forms.Application.StartupPath & "\QuizResources\List\QuizTypeNames.mc", FileMode.Create)
             fstream.Write(bytes, 0, bytes.Length)
@@ -840,7 +844,7 @@ SkipLanguage:
         'reserve2
         Try
             Strm = My.Resources.Reserve2
-            ReDim bytes(Strm.Length)
+            ReDim bytes(Strm.Length - 1)
             Strm.Read(bytes, 0, Int(Strm.Length))
             Dim fstream As New FileStream(System.Windows.Forms.Application.StartupPath & "\QuizResources\List\Reserve2.mc", FileMode.Create)
             fstream.Write(bytes, 0, bytes.Length)

@@ -21,7 +21,7 @@ Partial Module mdlFileAccess
                         "*", ""), _
                         "?", ""), _
                         "<", ""), _
-                        "\", ""), _
+                        """", ""), _
                         ">", ""), _
                         "|", "")
     End Function

@@ -38,6 +38,7 @@ Partial Module mdlFileAccess
             mFs1.CreateFolder(CommonApplicationFolder & "\Tornenor\language\bg")
             mFs1.CreateFolder(CommonApplicationFolder & "\Tornenor\language\de")
             mFs1.CreateFolder(CommonApplicationFolder & "\Tornenor\language\el")
+            mFs1.CreateFolder(CommonApplicationFolder & "\Tornenor\language\es")
             mFs1.CreateFolder(CommonApplicationFolder & "\Tornenor\language\nl")
             mFs1.CreateFolder(CommonApplicationFolder & "\Tornenor\language\pt")
             mFs1.CreateFolder(CommonApplicationFolder & "\Tornenor\language\cs")
@@ -46,9 +47,9 @@ Partial Module mdlFileAccess
             mFs1.CreateFolder(CommonApplicationFolder & "\Tornenor\List")
         Catch
             Try
-                ' If UserProjectsFolder exists, this fallback creates nothing and skips every copy
-                ' into the common folder.
-                If My.Computer.FileSystem.DirectoryExists(UserProjectsFolder) Then GoTo Finish
+                ' If the first attempt made the whole tree, down to List, this fallback creates
+                ' nothing and skips every copy into the common folder.
+                If My.Computer.FileSystem.DirectoryExists(CommonApplicationFolder & "\Tornenor\List") Then GoTo Finish
                 ' CreateDirectory creates missing parents and does not fail on existing folders.
                 ' That lets it finish a tree the first attempt left half made.
                 My.Computer.FileSystem.CreateDirectory(CommonApplicationFolder & "\Tornenor")
@@ -57,6 +58,7 @@ Partial Module mdlFileAccess
                 My.Computer.FileSystem.CreateDirectory(CommonApplicationFolder & "\Tornenor\language\bg")
                 My.Computer.FileSystem.CreateDirectory(CommonApplicationFolder & "\Tornenor\language\de")
                 My.Computer.FileSystem.CreateDirectory(CommonApplicationFolder & "\Tornenor\language\el")
+                My.Computer.FileSystem.CreateDirectory(CommonApplicationFolder & "\Tornenor\language\es")
                 My.Computer.FileSystem.CreateDirectory(CommonApplicationFolder & "\Tornenor\language\nl")
                 My.Computer.FileSystem.CreateDirectory(CommonApplicationFolder & "\Tornenor\language\pt")
                 My.Computer.FileSystem.CreateDirectory(CommonApplicationFolder & "\Tornenor\language\cs")
@@ -71,9 +73,9 @@ Partial Module mdlFileAccess
         End Try
         Try
             sw = My.Resources.QResourceen
-            ' ReDim takes an upper bound, not a count. A 100-byte stream gives a 101-byte array
-            ' whose last byte stays zero, and writing bytes.Length puts all 101 bytes in the file.
-            ReDim bytes(sw.Length)
+            ' ReDim takes an upper bound, not a count, so Length - 1 gives an array that holds the
+            ' stream's bytes exactly, and writing bytes.Length puts just those bytes in the file.
+            ReDim bytes(sw.Length - 1)
             ' Length is a Long, and CInt overflows for streams over 2,147,483,647 bytes. Read may
             ' also return fewer bytes than asked, and the count it returns is not checked.
             sw.Read(bytes, 0, CInt(sw.Length))
@@ -87,7 +89,7 @@ Partial Module mdlFileAccess
         End Try
         Try
             sw = My.Resources.Resourceen
-            ReDim bytes(sw.Length)
+            ReDim bytes(sw.Length - 1)
             sw.Read(bytes, 0, CInt(sw.Length))
             Dim fs As New FileStream(CommonApplicationFolder & "\Tornenor\language\en\Resource.xml", FileMode.Create)
             fs.Write(bytes, 0, bytes.Length)
@@ -98,7 +100,7 @@ Partial Module mdlFileAccess
 
         Try
             sw = My.Resources.QResourcede
-            ReDim bytes(sw.Length)
+            ReDim bytes(sw.Length - 1)
             sw.Read(bytes, 0, CInt(sw.Length))
             Dim fs As New FileStream(CommonApplicationFolder & "\Tornenor\language\de\QResource.xml", FileMode.Create)
             fs.Write(bytes, 0, bytes.Length)
@@ -108,7 +110,7 @@ Partial Module mdlFileAccess
         End Try
         Try
             sw = My.Resources.Resourcede
-            ReDim bytes(sw.Length)
+            ReDim bytes(sw.Length - 1)
             sw.Read(bytes, 0, CInt(sw.Length))
             Dim fs As New FileStream(CommonApplicationFolder & "\Tornenor\language\de\Resource.xml", FileMode.Create)
             fs.Write(bytes, 0, bytes.Length)
@@ -120,7 +122,7 @@ Partial Module mdlFileAccess
 
         Try
             sw = My.Resources.QResourcebg
-            ReDim bytes(sw.Length)
+            ReDim bytes(sw.Length - 1)
             sw.Read(bytes, 0, CInt(sw.Length))
             Dim fs As New FileStream(CommonApplicationFolder & "\Tornenor\language\bg\QResource.xml", FileMode.Create)
             fs.Write(bytes, 0, bytes.Length)
@@ -132,7 +134,7 @@ Partial Module mdlFileAccess
 
         Try
             sw = My.Resources.QResourceel
-            ReDim bytes(sw.Length)
+            ReDim bytes(sw.Length - 1)
             sw.Read(bytes, 0, CInt(sw.Length))
             Dim fs As New FileStream(CommonApplicationFolder & "\Tornenor\language\el\QResource.xml", FileMode.Create)
             fs.Write(bytes, 0, bytes.Length)
@@ -142,7 +144,7 @@ Partial Module mdlFileAccess
         End Try
         Try
             sw = My.Resources.QResourcees
-            ReDim bytes(sw.Length)
+            ReDim bytes(sw.Length - 1)
             sw.Read(bytes, 0, CInt(sw.Length))
             Dim fs As New FileStream(CommonApplicationFolder & "\Tornenor\language\es\QResource.xml", FileMode.Create)
             fs.Write(bytes, 0, bytes.Length)
@@ -154,7 +156,7 @@ Partial Module mdlFileAccess
 
         Try
             sw = My.Resources.QResourcenl
-            ReDim bytes(sw.Length)
+            ReDim bytes(sw.Length - 1)
             sw.Read(bytes, 0, CInt(sw.Length))
             Dim fs As New FileStream(CommonApplicationFolder & "\Tornenor\language\nl\QResource.xml", FileMode.Create)
             fs.Write(bytes, 0, bytes.Length)
@@ -166,7 +168,7 @@ Partial Module mdlFileAccess
 
         Try
             sw = My.Resources.QResourcept
-            ReDim bytes(sw.Length)
+            ReDim bytes(sw.Length - 1)
             sw.Read(bytes, 0, CInt(sw.Length))
             Dim fs As New FileStream(CommonApplicationFolder & "\Tornenor\language\pt\QResource.xml", FileMode.Create)
             fs.Write(bytes, 0, bytes.Length)
@@ -178,7 +180,7 @@ Partial Module mdlFileAccess
 
         Try
             sw = My.Resources.QResourcecs
-            ReDim bytes(sw.Length)
+            ReDim bytes(sw.Length - 1)
             sw.Read(bytes, 0, CInt(sw.Length))
             Dim fs As New FileStream(CommonApplicationFolder & "\Tornenor\language\cs\QResource.xml", FileMode.Create)
             fs.Write(bytes, 0, bytes.Length)
@@ -190,13 +192,10 @@ Partial Module mdlFileAccess
 
         Try
             sw = My.Resources.QResourcetr
-            ReDim bytes(sw.Length)
+            ReDim bytes(sw.Length - 1)
             sw.Read(bytes, 0, CInt(sw.Length))
             Dim fs As New FileStream(CommonApplicationFolder & "\Tornenor\language\tr\QResource.xml", FileMode.Create)
-            ' This writes Length - 1 bytes of the Length + 1 array: 100 bytes for a 100-byte
-            ' stream. The common-folder tr and fr files therefore lack the trailing zero byte the
-            ' other files get.
-            fs.Write(bytes, 0, bytes.Length - 1)
+            fs.Write(bytes, 0, bytes.Length)
             fs.Close()
             fs.Dispose()
         Catch
@@ -205,10 +204,10 @@ Partial Module mdlFileAccess
 
         Try
             sw = My.Resources.QResourcefr
-            ReDim bytes(sw.Length)
+            ReDim bytes(sw.Length - 1)
             sw.Read(bytes, 0, CInt(sw.Length))
             Dim fs As New FileStream(CommonApplicationFolder & "\Tornenor\language\fr\QResource.xml", FileMode.Create)
-            fs.Write(bytes, 0, bytes.Length - 1)
+            fs.Write(bytes, 0, bytes.Length)
             fs.Close()
             fs.Dispose()
         Catch
@@ -218,7 +217,7 @@ Partial Module mdlFileAccess
         Try
             ' The three List files go to the List folder and use the .mc extension, not .xml.
             sw = My.Resources.CorrectAnswer
-            ReDim bytes(sw.Length)
+            ReDim bytes(sw.Length - 1)
             sw.Read(bytes, 0, CInt(sw.Length))
             Dim fs As New FileStream(CommonApplicationFolder & "\Tornenor\List\CorrectAnswer.mc", FileMode.Create)
             fs.Write(bytes, 0, bytes.Length)
@@ -228,7 +227,7 @@ Partial Module mdlFileAccess
         End Try
         Try
             sw = My.Resources.QuizTypeNames1
-            ReDim bytes(sw.Length)
+            ReDim bytes(sw.Length - 1)
             sw.Read(bytes, 0, CInt(sw.Length))
             Dim fs As New FileStream(CommonApplicationFolder & "\Tornenor\List\QuizTypeNames.mc", FileMode.Create)
             fs.Write(bytes, 0, bytes.Length)
@@ -238,7 +237,7 @@ Partial Module mdlFileAccess
         End Try
         Try
             sw = My.Resources.Reserve2
-            ReDim bytes(sw.Length)
+            ReDim bytes(sw.Length - 1)
             sw.Read(bytes, 0, CInt(sw.Length))
             Dim fs As New FileStream(CommonApplicationFolder & "\Tornenor\List\Reserve2.mc", FileMode.Create)
             fs.Write(bytes, 0, bytes.Length)
@@ -269,6 +268,7 @@ Finish:
                 mFs1.CreateFolder(Application.StartupPath & "\QuizResources\language\bg")
                 mFs1.CreateFolder(Application.StartupPath & "\QuizResources\language\de")
                 mFs1.CreateFolder(Application.StartupPath & "\QuizResources\language\el")
+                mFs1.CreateFolder(Application.StartupPath & "\QuizResources\language\es")
                 mFs1.CreateFolder(Application.StartupPath & "\QuizResources\language\nl")
                 mFs1.CreateFolder(Application.StartupPath & "\QuizResources\language\pt")
                 mFs1.CreateFolder(Application.StartupPath & "\QuizResources\language\cs")
@@ -288,6 +288,7 @@ Finish:
                     My.Computer.FileSystem.CreateDirectory(Application.StartupPath & "\QuizResources\language\bg")
                     My.Computer.FileSystem.CreateDirectory(Application.StartupPath & "\QuizResources\language\de")
                     My.Computer.FileSystem.CreateDirectory(Application.StartupPath & "\QuizResources\language\el")
+                    My.Computer.FileSystem.CreateDirectory(Application.StartupPath & "\QuizResources\language\es")
                     My.Computer.FileSystem.CreateDirectory(Application.StartupPath & "\QuizResources\language\nl")
                     My.Computer.FileSystem.CreateDirectory(Application.StartupPath & "\QuizResources\language\pt")
                     My.Computer.FileSystem.CreateDirectory(Application.StartupPath & "\QuizResources\language\cs")
@@ -304,7 +305,7 @@ Finish:
             'create the language files
             Try
                 sw = My.Resources.QResourceen
-                ReDim bytes(sw.Length)
+                ReDim bytes(sw.Length - 1)
                 sw.Read(bytes, 0, CInt(sw.Length))
                 Dim fs As New FileStream(Application.StartupPath & "\QuizResources\language\en\QResource.xml", FileMode.Create)
                 fs.Write(bytes, 0, bytes.Length)
@@ -314,7 +315,7 @@ Finish:
             End Try
             Try
                 sw = My.Resources.Resourceen
-                ReDim bytes(sw.Length)
+                ReDim bytes(sw.Length - 1)
                 sw.Read(bytes, 0, CInt(sw.Length))
                 Dim fs As New FileStream(Application.StartupPath & "\QuizResources\language\en\Resource.xml", FileMode.Create)
                 fs.Write(bytes, 0, bytes.Length)
@@ -325,7 +326,7 @@ Finish:
 
             Try
                 sw = My.Resources.QResourcede
-                ReDim bytes(sw.Length)
+                ReDim bytes(sw.Length - 1)
                 sw.Read(bytes, 0, CInt(sw.Length))
                 Dim fs As New FileStream(Application.StartupPath & "\QuizResources\language\de\QResource.xml", FileMode.Create)
                 fs.Write(bytes, 0, bytes.Length)
@@ -335,7 +336,7 @@ Finish:
             End Try
             Try
                 sw = My.Resources.Resourcede
-                ReDim bytes(sw.Length)
+                ReDim bytes(sw.Length - 1)
                 sw.Read(bytes, 0, CInt(sw.Length))
                 Dim fs As New FileStream(Application.StartupPath & "\QuizResources\language\de\Resource.xml", FileMode.Create)
                 fs.Write(bytes, 0, bytes.Length)
@@ -347,7 +348,7 @@ Finish:
 
             Try
                 sw = My.Resources.QResourcebg
-                ReDim bytes(sw.Length)
+                ReDim bytes(sw.Length - 1)
                 sw.Read(bytes, 0, CInt(sw.Length))
                 Dim fs As New FileStream(Application.StartupPath & "\QuizResources\language\bg\QResource.xml", FileMode.Create)
                 fs.Write(bytes, 0, bytes.Length)
@@ -359,7 +360,7 @@ Finish:
 
             Try
                 sw = My.Resources.QResourceel
-                ReDim bytes(sw.Length)
+                ReDim bytes(sw.Length - 1)
                 sw.Read(bytes, 0, CInt(sw.Length))
                 Dim fs As New FileStream(Application.StartupPath & "\QuizResources\language\el\QResource.xml", FileMode.Create)
                 fs.Write(bytes, 0, bytes.Length)
@@ -371,7 +372,7 @@ Finish:
 
             Try
                 sw = My.Resources.QResourcees
-                ReDim bytes(sw.Length)
+                ReDim bytes(sw.Length - 1)
                 sw.Read(bytes, 0, CInt(sw.Length))
                 Dim fs As New FileStream(Application.StartupPath & "\QuizResources\language\es\QResource.xml", FileMode.Create)
                 fs.Write(bytes, 0, bytes.Length)
@@ -383,7 +384,7 @@ Finish:
 
             Try
                 sw = My.Resources.QResourcenl
-                ReDim bytes(sw.Length)
+                ReDim bytes(sw.Length - 1)
                 sw.Read(bytes, 0, CInt(sw.Length))
                 Dim fs As New FileStream(Application.StartupPath & "\QuizResources\language\nl\QResource.xml", FileMode.Create)
                 fs.Write(bytes, 0, bytes.Length)
@@ -395,7 +396,7 @@ Finish:
 
             Try
                 sw = My.Resources.QResourcept
-                ReDim bytes(sw.Length)
+                ReDim bytes(sw.Length - 1)
                 sw.Read(bytes, 0, CInt(sw.Length))
                 Dim fs As New FileStream(Application.StartupPath & "\QuizResources\language\pt\QResource.xml", FileMode.Create)
 
@@ -408,7 +409,7 @@ Finish:
 
             Try
                 sw = My.Resources.QResourcecs
-                ReDim bytes(sw.Length)
+                ReDim bytes(sw.Length - 1)
                 sw.Read(bytes, 0, CInt(sw.Length))
                 Dim fs As New FileStream(Application.StartupPath & "\QuizResources\language\cs\QResource.xml", FileMode.Create)
 
@@ -421,12 +422,10 @@ Finish:
 
             Try
                 sw = My.Resources.QResourcetr
-                ReDim bytes(sw.Length)
+                ReDim bytes(sw.Length - 1)
                 sw.Read(bytes, 0, CInt(sw.Length))
                 Dim fs As New FileStream(Application.StartupPath & "\QuizResources\language\tr\QResource.xml", FileMode.Create)
 
-                ' Unlike the common-folder copy, tr here writes bytes.Length, so this file keeps
-                ' the trailing zero byte.
                 fs.Write(bytes, 0, bytes.Length)
                 fs.Close()
                 fs.Dispose()
@@ -436,10 +435,8 @@ Finish:
 
             Try
                 sw = My.Resources.QResourcefr
-                ReDim bytes(sw.Length)
+                ReDim bytes(sw.Length - 1)
                 sw.Read(bytes, 0, CInt(sw.Length))
-                ' fr here also writes bytes.Length, unlike its common-folder copy, which writes
-                ' one byte less.
                 Dim fs As New FileStream(Application.StartupPath & "\QuizResources\language\fr\QResource.xml", FileMode.Create)
                 fs.Write(bytes, 0, bytes.Length)
                 fs.Close()
@@ -448,7 +445,7 @@ Finish:
             End Try
             Try
                 sw = My.Resources.CorrectAnswer
-                ReDim bytes(sw.Length)
+                ReDim bytes(sw.Length - 1)
                 sw.Read(bytes, 0, CInt(sw.Length))
                 Dim fs As New FileStream(Application.StartupPath & "\QuizResources\List\CorrectAnswer.mc", FileMode.Create)
                 fs.Write(bytes, 0, bytes.Length)
@@ -458,7 +455,7 @@ Finish:
             End Try
             Try
                 sw = My.Resources.QuizTypeNames1
-                ReDim bytes(sw.Length)
+                ReDim bytes(sw.Length - 1)
                 sw.Read(bytes, 0, CInt(sw.Length))
                 Dim fs As New FileStream(Application.StartupPath & "\QuizResources\List\QuizTypeNames.mc", FileMode.Create)
                 fs.Write(bytes, 0, bytes.Length)
@@ -468,7 +465,7 @@ Finish:
             End Try
             Try
                 sw = My.Resources.Reserve2
-                ReDim bytes(sw.Length)
+                ReDim bytes(sw.Length - 1)
                 sw.Read(bytes, 0, CInt(sw.Length))
                 Dim fs As New FileStream(Application.StartupPath & "\QuizResources\List\Reserve2.mc", FileMode.Create)
                 fs.Write(bytes, 0, bytes.Length)

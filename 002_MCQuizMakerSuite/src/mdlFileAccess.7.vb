@@ -28,7 +28,7 @@ Partial Module mdlFileAccess
         Dim arrFiles(0) As String
         arrFiles(0) = Nothing
 
-        Return False
+        Return True
     End Function
 
     Public Function FindDefaultBrowser() As Boolean
@@ -73,7 +73,7 @@ Partial Module mdlFileAccess
         Dim fs As New FileStream(sFile, FileMode.Open, FileAccess.Read)
         ' Convert.ToInt32 throws OverflowException for a file of 2 GB or more, so this path only
         ' handles files below that size.
-        Dim arrBytes(Convert.ToInt32(fs.Length)) As Byte
+        Dim arrBytes(Convert.ToInt32(fs.Length) - 1) As Byte
         fs.Read(arrBytes, 0, Convert.ToInt32(fs.Length))
         fs.Close()
         fs.Dispose()
@@ -101,6 +101,7 @@ Partial Module mdlFileAccess
         ' holding one line break.
         sw.WriteLine(Text)
         sw.Close()
+        Return sFile
     End Function
 
     ''' <summary>
@@ -164,7 +165,7 @@ Partial Module mdlFileAccess
         ' stop the others. The return value does not report which sounds were written.
         Try
             pic = My.Resources.cuckoo
-            ReDim b(CInt(pic.Length))
+            ReDim b(CInt(pic.Length) - 1)
             pic.Read(b, 0, Int(CInt(pic.Length)))
             Dim fs As New System.IO.FileStream(UserProjectsFolder & "\Resources\Sounds\cuckoo.wav", IO.FileMode.Create)
             fs.Write(b, 0, b.Length)
@@ -175,7 +176,7 @@ Partial Module mdlFileAccess
         Try
 
             pic = My.Resources.bonus
-            ReDim b(CInt(pic.Length))
+            ReDim b(CInt(pic.Length) - 1)
             pic.Read(b, 0, Int(CInt(pic.Length)))
             Dim fs As New System.IO.FileStream(UserProjectsFolder & "\Resources\Sounds\bonus.wav", IO.FileMode.Create)
             fs.Write(b, 0, b.Length)
@@ -183,16 +184,19 @@ Partial Module mdlFileAccess
             fs.Dispose()
         Catch
         End Try
-        pic = My.Resources.camera
-        ReDim b(CInt(pic.Length))
-        pic.Read(b, 0, Int(CInt(pic.Length)))
-        Dim fs1 As New System.IO.FileStream(UserProjectsFolder & "\Resources\Sounds\camera.wav", IO.FileMode.Create)
-        fs1.Write(b, 0, b.Length)
-        fs1.Close()
-        fs1.Dispose()
+        Try
+            pic = My.Resources.camera
+            ReDim b(CInt(pic.Length) - 1)
+            pic.Read(b, 0, Int(CInt(pic.Length)))
+            Dim fs1 As New System.IO.FileStream(UserProjectsFolder & "\Resources\Sounds\camera.wav", IO.FileMode.Create)
+            fs1.Write(b, 0, b.Length)
+            fs1.Close()
+            fs1.Dispose()
+        Catch
+        End Try
         Try
             pic = My.Resources.car
-            ReDim b(CInt(pic.Length))
+            ReDim b(CInt(pic.Length) - 1)
             pic.Read(b, 0, Int(CInt(pic.Length)))
             Dim fs As New System.IO.FileStream(UserProjectsFolder & "\Resources\Sounds\car.wav", IO.FileMode.Create)
             fs.Write(b, 0, b.Length)
@@ -202,7 +206,7 @@ Partial Module mdlFileAccess
         End Try
         Try
             pic = My.Resources.cash
-            ReDim b(CInt(pic.Length))
+            ReDim b(CInt(pic.Length) - 1)
             pic.Read(b, 0, Int(CInt(pic.Length)))
             Dim fs As New System.IO.FileStream(UserProjectsFolder & "\Resources\Sounds\cash.wav", IO.FileMode.Create)
             fs.Write(b, 0, b.Length)
@@ -212,7 +216,7 @@ Partial Module mdlFileAccess
         End Try
         Try
             pic = My.Resources.cavalry
-            ReDim b(CInt(pic.Length))
+            ReDim b(CInt(pic.Length) - 1)
             pic.Read(b, 0, Int(CInt(pic.Length)))
             Dim fs As New System.IO.FileStream(UserProjectsFolder & "\Resources\Sounds\cavalry.wav", IO.FileMode.Create)
             fs.Write(b, 0, b.Length)
@@ -222,7 +226,7 @@ Partial Module mdlFileAccess
         End Try
         Try
             pic = My.Resources.chimes
-            ReDim b(CInt(pic.Length))
+            ReDim b(CInt(pic.Length) - 1)
             pic.Read(b, 0, Int(CInt(pic.Length)))
             Dim fs As New System.IO.FileStream(UserProjectsFolder & "\Resources\Sounds\chimes.wav", IO.FileMode.Create)
             fs.Write(b, 0, b.Length)
@@ -232,7 +236,7 @@ Partial Module mdlFileAccess
         End Try
         Try
             pic = My.Resources.creak
-            ReDim b(CInt(pic.Length))
+            ReDim b(CInt(pic.Length) - 1)
             pic.Read(b, 0, Int(CInt(pic.Length)))
             Dim fs As New System.IO.FileStream(UserProjectsFolder & "\Resources\Sounds\creak.wav", IO.FileMode.Create)
             fs.Write(b, 0, b.Length)
@@ -242,7 +246,7 @@ Partial Module mdlFileAccess
         End Try
         Try
             pic = My.Resources.ding
-            ReDim b(CInt(pic.Length))
+            ReDim b(CInt(pic.Length) - 1)
             pic.Read(b, 0, Int(CInt(pic.Length)))
             Dim fs As New System.IO.FileStream(UserProjectsFolder & "\Resources\Sounds\ding.wav", IO.FileMode.Create)
             fs.Write(b, 0, b.Length)
@@ -252,7 +256,7 @@ Partial Module mdlFileAccess
         End Try
         Try
             pic = My.Resources.doorbell
-            ReDim b(CInt(pic.Length))
+            ReDim b(CInt(pic.Length) - 1)
             pic.Read(b, 0, Int(CInt(pic.Length)))
             Dim fs As New System.IO.FileStream(UserProjectsFolder & "\Resources\Sounds\doorbell.wav", IO.FileMode.Create)
             fs.Write(b, 0, b.Length)
@@ -262,7 +266,7 @@ Partial Module mdlFileAccess
         End Try
         Try
             pic = My.Resources.drive
-            ReDim b(CInt(pic.Length))
+            ReDim b(CInt(pic.Length) - 1)
             pic.Read(b, 0, Int(CInt(pic.Length)))
             Dim fs As New System.IO.FileStream(UserProjectsFolder & "\Resources\Sounds\drive.wav", IO.FileMode.Create)
             fs.Write(b, 0, b.Length)
@@ -272,7 +276,7 @@ Partial Module mdlFileAccess
         End Try
         Try
             pic = My.Resources.doorbell
-            ReDim b(CInt(pic.Length))
+            ReDim b(CInt(pic.Length) - 1)
             pic.Read(b, 0, Int(CInt(pic.Length)))
             Dim fs As New System.IO.FileStream(UserProjectsFolder & "\Resources\Sounds\doorbell.wav", IO.FileMode.Create)
             fs.Write(b, 0, b.Length)
@@ -282,7 +286,7 @@ Partial Module mdlFileAccess
         End Try
         Try
             pic = My.Resources.drum
-            ReDim b(CInt(pic.Length))
+            ReDim b(CInt(pic.Length) - 1)
             pic.Read(b, 0, Int(CInt(pic.Length)))
             Dim fs As New System.IO.FileStream(UserProjectsFolder & "\Resources\Sounds\drum.wav", IO.FileMode.Create)
             fs.Write(b, 0, b.Length)
@@ -294,7 +298,7 @@ Partial Module mdlFileAccess
             ' The resource property is named _end because End is a Visual Basic keyword; the file
             ' is still written as end.wav.
             pic = My.Resources._end
-            ReDim b(CInt(pic.Length))
+            ReDim b(CInt(pic.Length) - 1)
             pic.Read(b, 0, Int(CInt(pic.Length)))
             Dim fs As New System.IO.FileStream(UserProjectsFolder & "\Resources\Sounds\end.wav", IO.FileMode.Create)
             fs.Write(b, 0, b.Length)
@@ -304,7 +308,7 @@ Partial Module mdlFileAccess
         End Try
         Try
             pic = My.Resources.evilaff
-            ReDim b(CInt(pic.Length))
+            ReDim b(CInt(pic.Length) - 1)
             pic.Read(b, 0, Int(CInt(pic.Length)))
             Dim fs As New System.IO.FileStream(UserProjectsFolder & "\Resources\Sounds\evilaff.wav", IO.FileMode.Create)
             fs.Write(b, 0, b.Length)
@@ -314,7 +318,7 @@ Partial Module mdlFileAccess
         End Try
         Try
             pic = My.Resources.explode
-            ReDim b(CInt(pic.Length))
+            ReDim b(CInt(pic.Length) - 1)
             pic.Read(b, 0, Int(CInt(pic.Length)))
             Dim fs As New System.IO.FileStream(UserProjectsFolder & "\Resources\Sounds\explode.wav", IO.FileMode.Create)
             fs.Write(b, 0, b.Length)
@@ -324,7 +328,7 @@ Partial Module mdlFileAccess
         End Try
         Try
             pic = My.Resources.glass
-            ReDim b(CInt(pic.Length))
+            ReDim b(CInt(pic.Length) - 1)
             pic.Read(b, 0, Int(CInt(pic.Length)))
             Dim fs As New System.IO.FileStream(UserProjectsFolder & "\Resources\Sounds\glass.wav", IO.FileMode.Create)
             fs.Write(b, 0, b.Length)
@@ -334,7 +338,7 @@ Partial Module mdlFileAccess
         End Try
         Try
             pic = My.Resources.gong
-            ReDim b(CInt(pic.Length))
+            ReDim b(CInt(pic.Length) - 1)
             pic.Read(b, 0, Int(CInt(pic.Length)))
             Dim fs As New System.IO.FileStream(UserProjectsFolder & "\Resources\Sounds\gong.wav", IO.FileMode.Create)
             fs.Write(b, 0, b.Length)
@@ -344,7 +348,7 @@ Partial Module mdlFileAccess
         End Try
         Try
             pic = My.Resources.good
-            ReDim b(CInt(pic.Length))
+            ReDim b(CInt(pic.Length) - 1)
             pic.Read(b, 0, Int(CInt(pic.Length)))
             Dim fs As New System.IO.FileStream(UserProjectsFolder & "\Resources\Sounds\good.wav", IO.FileMode.Create)
             fs.Write(b, 0, b.Length)
@@ -354,7 +358,7 @@ Partial Module mdlFileAccess
         End Try
         Try
             pic = My.Resources.gun
-            ReDim b(CInt(pic.Length))
+            ReDim b(CInt(pic.Length) - 1)
             pic.Read(b, 0, Int(CInt(pic.Length)))
             Dim fs As New System.IO.FileStream(UserProjectsFolder & "\Resources\Sounds\gun.wav", IO.FileMode.Create)
             fs.Write(b, 0, b.Length)
@@ -364,7 +368,7 @@ Partial Module mdlFileAccess
         End Try
         Try
             pic = My.Resources.kiss
-            ReDim b(CInt(pic.Length))
+            ReDim b(CInt(pic.Length) - 1)
             pic.Read(b, 0, Int(CInt(pic.Length)))
             Dim fs As New System.IO.FileStream(UserProjectsFolder & "\Resources\Sounds\kiss.wav", IO.FileMode.Create)
             fs.Write(b, 0, b.Length)
@@ -374,7 +378,7 @@ Partial Module mdlFileAccess
         End Try
         Try
             pic = My.Resources.luja
-            ReDim b(CInt(pic.Length))
+            ReDim b(CInt(pic.Length) - 1)
             pic.Read(b, 0, Int(CInt(pic.Length)))
             Dim fs As New System.IO.FileStream(UserProjectsFolder & "\Resources\Sounds\luja.wav", IO.FileMode.Create)
             fs.Write(b, 0, b.Length)
@@ -384,7 +388,7 @@ Partial Module mdlFileAccess
         End Try
         Try
             pic = My.Resources.magun
-            ReDim b(CInt(pic.Length))
+            ReDim b(CInt(pic.Length) - 1)
             pic.Read(b, 0, Int(CInt(pic.Length)))
             Dim fs As New System.IO.FileStream(UserProjectsFolder & "\Resources\Sounds\magun.wav", IO.FileMode.Create)
             fs.Write(b, 0, b.Length)
@@ -394,7 +398,7 @@ Partial Module mdlFileAccess
         End Try
         Try
             pic = My.Resources.moo
-            ReDim b(CInt(pic.Length))
+            ReDim b(CInt(pic.Length) - 1)
             pic.Read(b, 0, Int(CInt(pic.Length)))
             Dim fs As New System.IO.FileStream(UserProjectsFolder & "\Resources\Sounds\moo.wav", IO.FileMode.Create)
             fs.Write(b, 0, b.Length)
@@ -404,7 +408,7 @@ Partial Module mdlFileAccess
         End Try
         Try
             pic = My.Resources.no
-            ReDim b(CInt(pic.Length))
+            ReDim b(CInt(pic.Length) - 1)
             pic.Read(b, 0, Int(CInt(pic.Length)))
             Dim fs As New System.IO.FileStream(UserProjectsFolder & "\Resources\Sounds\no.wav", IO.FileMode.Create)
             fs.Write(b, 0, b.Length)
@@ -414,7 +418,7 @@ Partial Module mdlFileAccess
         End Try
         Try
             pic = My.Resources.phone
-            ReDim b(CInt(pic.Length))
+            ReDim b(CInt(pic.Length) - 1)
             pic.Read(b, 0, Int(CInt(pic.Length)))
             Dim fs As New System.IO.FileStream(UserProjectsFolder & "\Resources\Sounds\phone.wav", IO.FileMode.Create)
             fs.Write(b, 0, b.Length)
@@ -424,7 +428,7 @@ Partial Module mdlFileAccess
         End Try
         Try
             pic = My.Resources.ringout
-            ReDim b(CInt(pic.Length))
+            ReDim b(CInt(pic.Length) - 1)
             pic.Read(b, 0, Int(CInt(pic.Length)))
             Dim fs As New System.IO.FileStream(UserProjectsFolder & "\Resources\Sounds\ringout.wav", IO.FileMode.Create)
             fs.Write(b, 0, b.Length)
@@ -434,7 +438,7 @@ Partial Module mdlFileAccess
         End Try
         Try
             pic = My.Resources.scream
-            ReDim b(CInt(pic.Length))
+            ReDim b(CInt(pic.Length) - 1)
             pic.Read(b, 0, Int(CInt(pic.Length)))
             Dim fs As New System.IO.FileStream(UserProjectsFolder & "\Resources\Sounds\scream.wav", IO.FileMode.Create)
             fs.Write(b, 0, b.Length)
@@ -444,7 +448,7 @@ Partial Module mdlFileAccess
         End Try
         Try
             pic = My.Resources.sheep
-            ReDim b(CInt(pic.Length))
+            ReDim b(CInt(pic.Length) - 1)
             pic.Read(b, 0, Int(CInt(pic.Length)))
             Dim fs As New System.IO.FileStream(UserProjectsFolder & "\Resources\Sounds\sheep.wav", IO.FileMode.Create)
             fs.Write(b, 0, b.Length)
@@ -454,7 +458,7 @@ Partial Module mdlFileAccess
         End Try
         Try
             pic = My.Resources.snore
-            ReDim b(CInt(pic.Length))
+            ReDim b(CInt(pic.Length) - 1)
             pic.Read(b, 0, Int(CInt(pic.Length)))
             Dim fs As New System.IO.FileStream(UserProjectsFolder & "\Resources\Sounds\snore.wav", IO.FileMode.Create)
             fs.Write(b, 0, b.Length)
@@ -464,7 +468,7 @@ Partial Module mdlFileAccess
         End Try
         Try
             pic = My.Resources.tt
-            ReDim b(CInt(pic.Length))
+            ReDim b(CInt(pic.Length) - 1)
             pic.Read(b, 0, Int(CInt(pic.Length)))
             Dim fs As New System.IO.FileStream(UserProjectsFolder & "\Resources\Sounds\tt.wav", IO.FileMode.Create)
             fs.Write(b, 0, b.Length)
@@ -474,7 +478,7 @@ Partial Module mdlFileAccess
         End Try
         Try
             pic = My.Resources.whoosh
-            ReDim b(CInt(pic.Length))
+            ReDim b(CInt(pic.Length) - 1)
             pic.Read(b, 0, Int(CInt(pic.Length)))
             Dim fs As New System.IO.FileStream(UserProjectsFolder & "\Resources\Sounds\whoosh.wav", IO.FileMode.Create)
             fs.Write(b, 0, b.Length)
@@ -484,7 +488,7 @@ Partial Module mdlFileAccess
         End Try
         Try
             pic = My.Resources.wow
-            ReDim b(CInt(pic.Length))
+            ReDim b(CInt(pic.Length) - 1)
             pic.Read(b, 0, Int(CInt(pic.Length)))
             Dim fs As New System.IO.FileStream(UserProjectsFolder & "\Resources\Sounds\wow.wav", IO.FileMode.Create)
             fs.Write(b, 0, b.Length)
@@ -495,7 +499,7 @@ Partial Module mdlFileAccess
         Try
 
             pic = My.Resources.zish
-            ReDim b(CInt(pic.Length))
+            ReDim b(CInt(pic.Length) - 1)
             pic.Read(b, 0, Int(CInt(pic.Length)))
             Dim fs As New System.IO.FileStream(UserProjectsFolder & "\Resources\Sounds\zish.wav", IO.FileMode.Create)
             fs.Write(b, 0, b.Length)

@@ -316,6 +316,7 @@ vistaticker:
 
         System.Windows.Forms.Application.DoEvents()
 
+        TargetString = ""
         If Not TargetResourceStream Is Nothing Then
             Dim RessourceReader As New System.IO.StreamReader(TargetResourceStream)
             TargetString = RessourceReader.ReadToEnd

@@ -73,9 +73,11 @@ Public Class FileModuleTests
         UpdateLanguageFiles()
 
         Assert.False(File.Exists(stale))
-        For Each file As String In {"language/en/QResource.xml", "language/en/Resource.xml", "language/de/Resource.xml", "language/tr/QResource.xml", "List/Reserve2.mc"}
+        For Each file As String In {"language/en/QResource.xml", "language/en/Resource.xml", "language/de/Resource.xml", "language/tr/QResource.xml", "language/es/QResource.xml", "List/Reserve2.mc"}
             Assert.True(IO.File.Exists(Path.Combine(Home, "Common", "Tornenor", file)), file)
         Next
+        Assert.Equal(ResourceBytes("QResourceen"), File.ReadAllBytes(Path.Combine(Home, "Common", "Tornenor", "language", "en", "QResource.xml")))
+        Assert.Equal(ResourceBytes("QResourcetr"), File.ReadAllBytes(Path.Combine(Home, "Common", "Tornenor", "language", "tr", "QResource.xml")))
     End Sub
 
     <Fact>
@@ -168,7 +170,7 @@ Public Class FileModuleTests
         Dim simple As String = Path.Combine(Home, "simple.txt")
 
         SaveTextTempFile("text")
-        SaveXMLTempFile("<xml/>")
+        Assert.Equal(UserProjectsFolder & "\temp.xml", SaveXMLTempFile("<xml/>"))
         SaveNewXMLFile("<new/>", xml)
         SaveSimpleText("simple", simple)
         SaveTempPHPFile("<?php ?>")

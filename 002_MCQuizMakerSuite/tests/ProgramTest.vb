@@ -45,6 +45,15 @@ Public MustInherit Class ProgramTest
         Directory.Delete(Home, True)
     End Sub
 
+    ''' <summary>The bytes of one of the program's stream resources, as it ships them.</summary>
+    Protected Shared Function ResourceBytes(ByVal Name As String) As Byte()
+        Using stream As Stream = Global.MC_Quiz_Maker_Suite.My.Resources.ResourceManager.GetStream(Name)
+            Dim bytes(CInt(stream.Length) - 1) As Byte
+            stream.Read(bytes, 0, bytes.Length)
+            Return bytes
+        End Using
+    End Function
+
     ''' <summary>
     ''' Registers as the default browser a script that writes its arguments to a log, each in
     ''' brackets, a line a launch; Dispose puts back the command that was there.

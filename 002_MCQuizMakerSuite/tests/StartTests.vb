@@ -45,6 +45,32 @@ Public Class StartTests
     End Sub
 
     <Fact>
+    Public Sub StartUpFiles_AreWrittenWhole_SpanishIncluded_AndARecopyKeepsTheUsersQuizAndDatabase()
+        Dim quiz As String = Path.Combine(Projects, "Days of the Week.MCQUIZ")
+        Dim database As String = Path.Combine(Projects, "Resources", "Database", "mc.mdb")
+        Dim spanish As String = Path.Combine(Home, "Common", "Tornenor", "language", "es", "QResource.xml")
+
+        FirstorNewRun()
+        Assert.Equal(ResourceBytes("Days"), File.ReadAllBytes(quiz))
+        Assert.Equal(ResourceBytes("cuckoo"), File.ReadAllBytes(Path.Combine(Projects, "Resources", "Sounds", "cuckoo.wav")))
+        Assert.True(File.Exists(spanish))
+
+        ' A lost Temp folder brings the first-run copy again.
+        File.WriteAllText(quiz, "my quiz")
+        File.WriteAllText(database, "my data")
+        Directory.Delete(Path.Combine(Projects, "Resources", "Temp"))
+        FirstorNewRun()
+        Assert.Equal("my quiz", File.ReadAllText(quiz))
+        Assert.Equal("my data", File.ReadAllText(database))
+
+        ' mustBeThereFiles writes the shared language tree when it is missing, and tt.wav always.
+        Directory.Delete(Path.Combine(Home, "Common"), True)
+        mustBeThereFiles()
+        Assert.True(File.Exists(spanish))
+        Assert.Equal(ResourceBytes("tt"), File.ReadAllBytes(Path.Combine(Projects, "Resources", "Sounds", "tt.wav")))
+    End Sub
+
+    <Fact>
     Public Sub MainWindow_OpensWithItsMenusToolbarAndTheDefaultBrowserItem()
         RegisterBrowser()
         FindDefaultBrowser()
