@@ -43,9 +43,9 @@ Partial Module mdlFileAccess
 
 
         ' A name that contains "bkground" but matches none of the cases below, such as
-        ' "bkground99.gif", still reaches the save step, and this default picture is written under
-        ' that name.
-        Dim IMAGE As Bitmap = My.Resources.bkground1
+        ' "bkground99.gif", still reaches the save step, and the default picture set after them is
+        ' written under that name.
+        Dim IMAGE As Bitmap = Nothing
 
 
         ' Each name has its own If, and all the names differ, so at most one case matches. The
@@ -372,6 +372,8 @@ Partial Module mdlFileAccess
         If bitmapName = "bkground09.gif" Then
             IMAGE = My.Resources.bkground09
         End If
+
+        If IMAGE Is Nothing Then IMAGE = My.Resources.bkground1
 
         'Built-in backgrounds are saved to disk unless a custom image is in use
         If Not (InStr(bitmapName, "bkground") = 0 Or customImage) AndAlso InStr(bitmapName, "bkgroundx") = 0 Then
