@@ -1,7 +1,7 @@
 Imports System.Reflection
 Imports Microsoft.Win32
 
-''' <summary>Q15-Q16: the message forms, the e-book viewer and the registration re-check.</summary>
+''' <summary>The message forms, the e-book viewer and the registration re-check.</summary>
 Public Class DialogTests
     Inherits ProgramTest
 

@@ -1,4 +1,4 @@
-''' <summary>Q2-Q7: the jobs of the file module, on files and folders of the test's own.</summary>
+''' <summary>The jobs of the file module, on files and folders of the test's own.</summary>
 Public Class FileModuleTests
     Inherits ProgramTest
 

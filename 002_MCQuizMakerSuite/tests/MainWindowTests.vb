@@ -1,4 +1,4 @@
-''' <summary>Q8-Q14: the main window's toolbar, menus and helpers, clicked as a user clicks them.</summary>
+''' <summary>The main window's toolbar, menus and helpers, clicked as a user clicks them.</summary>
 Public Class MainWindowTests
     Inherits ProgramTest
 

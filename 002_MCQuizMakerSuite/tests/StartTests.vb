@@ -1,4 +1,4 @@
-''' <summary>Q1: the program's start.</summary>
+''' <summary>The program's start.</summary>
 Public Class StartTests
     Inherits ProgramTest
 
