@@ -351,7 +351,7 @@ Partial Public Class ThumbnailPanel
         End If
 
         'skip processing, if the window is being minimized
-        If CType(Me.ParentForm, Form).WindowState = FormWindowState.Minimized Then
+        If Me.ParentForm.WindowState = FormWindowState.Minimized Then
             Exit Sub
         End If
 
@@ -447,7 +447,7 @@ Partial Public Class ThumbnailPanel
 
     Private Sub ThumbSingleClicked(ByVal sender As System.Object, ByVal e As System.EventArgs, ByVal ThumbIndex As Integer)
 
-        Dim ThumbTemp As New Thumbnail
+        Dim ThumbTemp As Thumbnail
 
         Try
             ' This converts the one-based ThumbIndex back to a zero-based control index.
@@ -479,7 +479,7 @@ Partial Public Class ThumbnailPanel
 
     Private Sub ThumbDoubledClicked(ByVal sender As System.Object, ByVal e As System.EventArgs, ByVal ThumbIndex As Integer)
 
-        Dim ThumbTemp As New Thumbnail
+        Dim ThumbTemp As Thumbnail
 
         Try
             ThumbTemp = CType(Panel1.Controls.Item(ThumbIndex - 1), Thumbnail)
