@@ -29,8 +29,6 @@ Public Class BaseForm
     Private m_SafariBrowser As Browser
     Private m_ChromeBrowser As Browser
 
-    Private ci As String
-
     ''' <summary>
     ''' The UI culture is set before InitializeComponent so that the localized designer resources
     ''' load in LangChoice. An unknown culture name makes the CultureInfo constructor throw here.
@@ -248,15 +246,6 @@ Public Class BaseForm
 
         mnuItem = CType(sender, MenuItem)
 
-        If TypeOf sender Is MenuItem Then
-            'Launch from Browser menu
-            For index = 0 To 9 Step 1
-                If BrowserIndices(index, 0) = mnuItem.Text Then
-                    Dim LaunchBrowser As Browser = CType(BrowserIndices(index, 1), Browser)
-                End If
-            Next
-        End If
-
         MyBrowserIE = False
         If InStr(mnuItem.Text, "Internet Explorer") <> 0 Then
             MyBrowserIE = False
@@ -273,7 +262,6 @@ Public Class BaseForm
         ' Launching needs the same state the toolbar path checks: ViewQuizButtonBefore must leave
         ' MCQuizObj.Count other than -1 and ReleaseMe True. VB's Or evaluates both sides.
         If Not (MCQuizObj.Count = -1 Or ReleaseMe = False) AndAlso TypeOf sender Is MenuItem Then
-            DefaultBrowser = DefaultBrowser
             ' This is an exact, case-sensitive match on "Edge". Any other DefaultBrowser value
             ' sends "Default Browser" through the generic lookup below, which uses row 0.
             If DefaultBrowser = "Edge" And mnuItem.Text = "Default Browser" Then
@@ -553,7 +541,7 @@ Public Class BaseForm
     ''' inverted: checked means QuizCloseButton, QuizFeedback or ShowCorrectAnswer respectively is
     ''' False. CheckBox1, 4 and 5 map directly.
     ''' </summary>
-    Private Sub MenuItem5_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuIQuizFeedbackOptions.Click
+    Private Sub mnuIQuizFeedbackOptions_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuIQuizFeedbackOptions.Click
 
         Dim changeQFeed As New QuizFeedbackOptions
 
@@ -707,8 +695,8 @@ Public Class BaseForm
     End Sub
 
     ''' <summary>
-    ''' This uses the same mapping as MenuItem5_Click plus CheckBox7 for scoreEnd. Only scoreEnd is
-    ''' written to My.Settings; the other options are kept in memory and on MCQuizObj.
+    ''' This uses the same mapping as mnuIQuizFeedbackOptions_Click plus CheckBox7 for scoreEnd. Only
+    ''' scoreEnd is written to My.Settings; the other options are kept in memory and on MCQuizObj.
     ''' </summary>
     Private Sub MenuItem25_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem25.Click
         'Run the quiz feedback options dialog
@@ -781,8 +769,9 @@ Public Class BaseForm
         If changeQFeed.CheckBox7.Checked = False Then scoreEnd = False
         If changeQFeed.CheckBox7.Checked = True Then scoreEnd = True
 
-        ' This uses the same four-digit FeedbackChoices encoding as MenuItem5_Click, and CheckBox7
-        ' (scoreEnd) is not part of it. Any change to the mapping has to be made in both handlers.
+        ' This uses the same four-digit FeedbackChoices encoding as mnuIQuizFeedbackOptions_Click, and
+        ' CheckBox7 (scoreEnd) is not part of it. Any change to the mapping has to be made in both
+        ' handlers.
         MCQuizObj.TemplateVersion = "0.0.0"
 
         ' constructing values to set the Feedback Choices property of the Quiz Object in order
