@@ -29,10 +29,6 @@ Partial Module mdlFileAccess
     Function SaveSimpleText(ByVal Text As String, _
                    ByVal FilePath As String) As String
 
-        Dim ProjectFile, UserProjectFolder As String
-
-        UserProjectFolder = mdlGlobals.UserProjectsFolder
-
         ' This constructor overwrites an existing file rather than appending, and writes UTF-8.
         Dim sw As New StreamWriter(FilePath)
         ' WriteLine adds a line break, so the saved file always ends with a newline.

@@ -34,7 +34,6 @@ Partial Module mdlFileAccess
     End Function
     Public Function SaveQuizCommonDialog(ByVal Extension As String, ByVal Filter As String, ByVal FilterIndex As Integer, ByVal Filename As String, ByVal InitialFolder As String, ByVal OverwritePrompt As Boolean) As String
 
-        Dim Answer As Integer
         Dim Message As String
 
         'Fix for Vista
@@ -96,8 +95,7 @@ vistaticker:
 
         ShowMe = F.ShowDialog
 
-        ' DialogResult.Cancel has the value 2.
-        If ShowMe <> 2 Then
+        If ShowMe <> Windows.Forms.DialogResult.Cancel Then
 
             If My.Computer.FileSystem.FileExists(F.FileName) Then
                 Message = F.FileName & " already exists." & vbNewLine & "Do you want to replace it?"
@@ -106,7 +104,7 @@ vistaticker:
                     Return "Cancel"
                 End If
             End If
-        ElseIf ShowMe = 2 Then
+        ElseIf ShowMe = Windows.Forms.DialogResult.Cancel Then
             Return "Cancel"
         End If
 
@@ -294,10 +292,8 @@ vistaticker:
     Public Function GetResourceFile(ByVal ResourceName As String) As String
 
         Dim TargetString As String
-        Dim BytesNeeded As Object
         Dim TargetResourceStream As System.IO.Stream
         Dim TargetRessourcePath As String
-        Dim DevMCPath As Scripting.FileSystemObject
 
         TargetRessourcePath = ResourceName
 
