@@ -11,10 +11,8 @@ Partial Module mdlFileAccess
     ''' </summary>
     Public Function FirstorNewRun() As Boolean
         Dim oFSO As New Scripting.FileSystemObject
-        Dim sPath As String
         Dim bRunning As Boolean
         Dim ufExists As Boolean
-        sPath = Application.StartupPath & "multiple choice.exe"
         ' ufExists starts True and any folder that has to be created sets it to False. The full
         ' content copy runs only when it is False. Recreating a single missing subfolder, such as
         ' Temp, is enough to recopy everything. That recopy overwrites the templates, but the
@@ -603,7 +601,6 @@ Partial Module mdlFileAccess
                 file43.Dispose()
             Catch
             End Try
-            Dim infQR As New IO.FileInfo(sPath)
             Dim qrFiles() As String = IO.Directory.GetFiles(Application.StartupPath & "\QuizResources")
             ' mc.mdb is written only when missing, so the data stored in it survives a recopy.
             Try

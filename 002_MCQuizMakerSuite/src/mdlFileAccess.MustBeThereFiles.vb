@@ -72,10 +72,10 @@ Partial Module mdlFileAccess
             Dim upfolder As Object
             upfolder = My.Computer.Registry.GetValue("HKEY_CURRENT_USER\Software\VB and VBA Program Settings\Multiple Choice Quiz Maker\Version", "Upgraded", "xxx")
             If upfolder = Nothing Then
-                ufolder = "xxx"
+                upfolder = "xxx"
             End If
             If upfolder = "" Then
-                ufolder = "xxx"
+                upfolder = "xxx"
             End If
             If upfolder = "yes" Then
             Else
@@ -351,10 +351,10 @@ Partial Module mdlFileAccess
         If Not My.Computer.FileSystem.FileExists(UserProjectsFolder & "\Templates\sampler.html") Then
 
             Try
-                Dim str3 As String
-                str3 = My.Resources.sampler
+                Dim cFileContents As String
+                cFileContents = My.Resources.sampler
                 Dim tstream As New StreamWriter(UserProjectsFolder & "\Templates\sampler.html")
-                tstream.WriteLine(str3)
+                tstream.WriteLine(cFileContents)
                 tstream.Close()
                 tstream.Dispose()
             Catch

@@ -6,8 +6,6 @@ Partial Module mdlFileAccess
     Public Function UpdateTemplates() As Boolean
         Dim fso As New Scripting.FileSystemObject
         Dim sFile As String
-        sFile = Application.StartupPath & "multiple choice.exe"
-        Dim fi As New IO.FileInfo(sFile)
         Dim sArr() As String = System.IO.Directory.GetFiles(Application.StartupPath & "\QuizResources")
         ' The whole Templates folder is removed first so that templates no longer shipped in
         ' QuizResources\Templates do not stay behind. Force True also deletes read-only files.
@@ -25,9 +23,6 @@ Partial Module mdlFileAccess
             fi1.Attributes = fi1.Attributes And Not IO.FileAttributes.ReadOnly
             fso.CopyFile(sFile, UserProjectsFolder & "\Templates\" & fso.GetFileName(sFile), True)
         Next
-        Dim arrFiles(0) As String
-        arrFiles(0) = Nothing
-
         Return True
     End Function
 
@@ -110,38 +105,37 @@ Partial Module mdlFileAccess
     ''' and falls back to missing.gif on False.
     ''' </summary>
     Public Function IsFileOpen(ByVal fileIdent As String) As Boolean
-        Dim sFile As String = fileIdent
         Try
             ' FileShare.None makes the open fail if any other process has the file open, even if
             ' only for reading.
-            Dim stream As FileStream = File.Open(sFile, FileMode.Open, FileAccess.Read, FileShare.None)
+            Dim stream As FileStream = File.Open(fileIdent, FileMode.Open, FileAccess.Read, FileShare.None)
             stream.Close()
             stream.Dispose()
             Return True
         Catch ex As IO.IOException
             ' IOException covers sharing violations. The message is German only when
             ' LangChoiceInterface is exactly "de"; every other value gets English.
-            Dim str As String = ""
-            Dim str2 As String = ""
+            Dim message As String = ""
+            Dim title As String = ""
             If (LangChoiceInterface = "de") Then
-                str = "Es ist im Moment nicht möglich das Bild zu importieren. " & ControlChars.CrLf & _
+                message = "Es ist im Moment nicht möglich das Bild zu importieren. " & ControlChars.CrLf & _
                     "Bitte prüfen Sie ob die vorhandene Datei schon geöffnet" & ControlChars.CrLf & _
                     "oder mit Schreibschutz gespeichert ist." & ControlChars.CrLf & _
                     "Sie können auch versuchen das vorhandene Bild zuerst zu löschen und dann den Vorgang wiederholen." & ControlChars.CrLf & ControlChars.CrLf & _
                      "Die Fehlermeldung lautet:"
-                str2 = "Fehler bei Eröffnung des Bildes"
+                title = "Fehler bei Eröffnung des Bildes"
 
             Else
-                str = "There was an error while copying the image file to your resource image folder. " & ControlChars.CrLf & _
+                message = "There was an error while copying the image file to your resource image folder. " & ControlChars.CrLf & _
                     "Please verify that the existing image is not opened by any other programs" & ControlChars.CrLf & _
                     "and that the read only attribute is not set." & ControlChars.CrLf & _
                     "Alternatively you can delete the existing file manually and then try again" & ControlChars.CrLf & _
                     "to include your new image." & ControlChars.CrLf & ControlChars.CrLf & _
                      "The error description is:"
-                str2 = "Error opening image file"
+                title = "Error opening image file"
 
             End If
-            MsgBox(str & ControlChars.CrLf & ex.Message, Title:=str2)
+            MsgBox(message & ControlChars.CrLf & ex.Message, Title:=title)
             Return False
 
         Catch ex As Exception
@@ -160,13 +154,13 @@ Partial Module mdlFileAccess
     ''' </summary>
     Public Function MySoundFiles()
         Dim b() As Byte
-        Dim pic As System.IO.Stream = My.Resources.cuckoo
+        Dim resStream As System.IO.Stream = My.Resources.cuckoo
         ' Each sound sits in its own Try with an empty Catch so that one failing resource does not
         ' stop the others. The return value does not report which sounds were written.
         Try
-            pic = My.Resources.cuckoo
-            ReDim b(CInt(pic.Length) - 1)
-            pic.Read(b, 0, Int(CInt(pic.Length)))
+            resStream = My.Resources.cuckoo
+            ReDim b(CInt(resStream.Length) - 1)
+            resStream.Read(b, 0, CInt(resStream.Length))
             Dim fs As New System.IO.FileStream(UserProjectsFolder & "\Resources\Sounds\cuckoo.wav", IO.FileMode.Create)
             fs.Write(b, 0, b.Length)
             fs.Close()
@@ -175,9 +169,9 @@ Partial Module mdlFileAccess
         End Try
         Try
 
-            pic = My.Resources.bonus
-            ReDim b(CInt(pic.Length) - 1)
-            pic.Read(b, 0, Int(CInt(pic.Length)))
+            resStream = My.Resources.bonus
+            ReDim b(CInt(resStream.Length) - 1)
+            resStream.Read(b, 0, CInt(resStream.Length))
             Dim fs As New System.IO.FileStream(UserProjectsFolder & "\Resources\Sounds\bonus.wav", IO.FileMode.Create)
             fs.Write(b, 0, b.Length)
             fs.Close()
@@ -185,9 +179,9 @@ Partial Module mdlFileAccess
         Catch
         End Try
         Try
-            pic = My.Resources.camera
-            ReDim b(CInt(pic.Length) - 1)
-            pic.Read(b, 0, Int(CInt(pic.Length)))
+            resStream = My.Resources.camera
+            ReDim b(CInt(resStream.Length) - 1)
+            resStream.Read(b, 0, CInt(resStream.Length))
             Dim fs1 As New System.IO.FileStream(UserProjectsFolder & "\Resources\Sounds\camera.wav", IO.FileMode.Create)
             fs1.Write(b, 0, b.Length)
             fs1.Close()
@@ -195,9 +189,9 @@ Partial Module mdlFileAccess
         Catch
         End Try
         Try
-            pic = My.Resources.car
-            ReDim b(CInt(pic.Length) - 1)
-            pic.Read(b, 0, Int(CInt(pic.Length)))
+            resStream = My.Resources.car
+            ReDim b(CInt(resStream.Length) - 1)
+            resStream.Read(b, 0, CInt(resStream.Length))
             Dim fs As New System.IO.FileStream(UserProjectsFolder & "\Resources\Sounds\car.wav", IO.FileMode.Create)
             fs.Write(b, 0, b.Length)
             fs.Close()
@@ -205,9 +199,9 @@ Partial Module mdlFileAccess
         Catch
         End Try
         Try
-            pic = My.Resources.cash
-            ReDim b(CInt(pic.Length) - 1)
-            pic.Read(b, 0, Int(CInt(pic.Length)))
+            resStream = My.Resources.cash
+            ReDim b(CInt(resStream.Length) - 1)
+            resStream.Read(b, 0, CInt(resStream.Length))
             Dim fs As New System.IO.FileStream(UserProjectsFolder & "\Resources\Sounds\cash.wav", IO.FileMode.Create)
             fs.Write(b, 0, b.Length)
             fs.Close()
@@ -215,9 +209,9 @@ Partial Module mdlFileAccess
         Catch
         End Try
         Try
-            pic = My.Resources.cavalry
-            ReDim b(CInt(pic.Length) - 1)
-            pic.Read(b, 0, Int(CInt(pic.Length)))
+            resStream = My.Resources.cavalry
+            ReDim b(CInt(resStream.Length) - 1)
+            resStream.Read(b, 0, CInt(resStream.Length))
             Dim fs As New System.IO.FileStream(UserProjectsFolder & "\Resources\Sounds\cavalry.wav", IO.FileMode.Create)
             fs.Write(b, 0, b.Length)
             fs.Close()
@@ -225,9 +219,9 @@ Partial Module mdlFileAccess
         Catch
         End Try
         Try
-            pic = My.Resources.chimes
-            ReDim b(CInt(pic.Length) - 1)
-            pic.Read(b, 0, Int(CInt(pic.Length)))
+            resStream = My.Resources.chimes
+            ReDim b(CInt(resStream.Length) - 1)
+            resStream.Read(b, 0, CInt(resStream.Length))
             Dim fs As New System.IO.FileStream(UserProjectsFolder & "\Resources\Sounds\chimes.wav", IO.FileMode.Create)
             fs.Write(b, 0, b.Length)
             fs.Close()
@@ -235,9 +229,9 @@ Partial Module mdlFileAccess
         Catch
         End Try
         Try
-            pic = My.Resources.creak
-            ReDim b(CInt(pic.Length) - 1)
-            pic.Read(b, 0, Int(CInt(pic.Length)))
+            resStream = My.Resources.creak
+            ReDim b(CInt(resStream.Length) - 1)
+            resStream.Read(b, 0, CInt(resStream.Length))
             Dim fs As New System.IO.FileStream(UserProjectsFolder & "\Resources\Sounds\creak.wav", IO.FileMode.Create)
             fs.Write(b, 0, b.Length)
             fs.Close()
@@ -245,9 +239,9 @@ Partial Module mdlFileAccess
         Catch
         End Try
         Try
-            pic = My.Resources.ding
-            ReDim b(CInt(pic.Length) - 1)
-            pic.Read(b, 0, Int(CInt(pic.Length)))
+            resStream = My.Resources.ding
+            ReDim b(CInt(resStream.Length) - 1)
+            resStream.Read(b, 0, CInt(resStream.Length))
             Dim fs As New System.IO.FileStream(UserProjectsFolder & "\Resources\Sounds\ding.wav", IO.FileMode.Create)
             fs.Write(b, 0, b.Length)
             fs.Close()
@@ -255,9 +249,9 @@ Partial Module mdlFileAccess
         Catch
         End Try
         Try
-            pic = My.Resources.doorbell
-            ReDim b(CInt(pic.Length) - 1)
-            pic.Read(b, 0, Int(CInt(pic.Length)))
+            resStream = My.Resources.doorbell
+            ReDim b(CInt(resStream.Length) - 1)
+            resStream.Read(b, 0, CInt(resStream.Length))
             Dim fs As New System.IO.FileStream(UserProjectsFolder & "\Resources\Sounds\doorbell.wav", IO.FileMode.Create)
             fs.Write(b, 0, b.Length)
             fs.Close()
@@ -265,9 +259,9 @@ Partial Module mdlFileAccess
         Catch
         End Try
         Try
-            pic = My.Resources.drive
-            ReDim b(CInt(pic.Length) - 1)
-            pic.Read(b, 0, Int(CInt(pic.Length)))
+            resStream = My.Resources.drive
+            ReDim b(CInt(resStream.Length) - 1)
+            resStream.Read(b, 0, CInt(resStream.Length))
             Dim fs As New System.IO.FileStream(UserProjectsFolder & "\Resources\Sounds\drive.wav", IO.FileMode.Create)
             fs.Write(b, 0, b.Length)
             fs.Close()
@@ -275,9 +269,9 @@ Partial Module mdlFileAccess
         Catch
         End Try
         Try
-            pic = My.Resources.doorbell
-            ReDim b(CInt(pic.Length) - 1)
-            pic.Read(b, 0, Int(CInt(pic.Length)))
+            resStream = My.Resources.doorbell
+            ReDim b(CInt(resStream.Length) - 1)
+            resStream.Read(b, 0, CInt(resStream.Length))
             Dim fs As New System.IO.FileStream(UserProjectsFolder & "\Resources\Sounds\doorbell.wav", IO.FileMode.Create)
             fs.Write(b, 0, b.Length)
             fs.Close()
@@ -285,9 +279,9 @@ Partial Module mdlFileAccess
         Catch
         End Try
         Try
-            pic = My.Resources.drum
-            ReDim b(CInt(pic.Length) - 1)
-            pic.Read(b, 0, Int(CInt(pic.Length)))
+            resStream = My.Resources.drum
+            ReDim b(CInt(resStream.Length) - 1)
+            resStream.Read(b, 0, CInt(resStream.Length))
             Dim fs As New System.IO.FileStream(UserProjectsFolder & "\Resources\Sounds\drum.wav", IO.FileMode.Create)
             fs.Write(b, 0, b.Length)
             fs.Close()
@@ -297,9 +291,9 @@ Partial Module mdlFileAccess
         Try
             ' The resource property is named _end because End is a Visual Basic keyword; the file
             ' is still written as end.wav.
-            pic = My.Resources._end
-            ReDim b(CInt(pic.Length) - 1)
-            pic.Read(b, 0, Int(CInt(pic.Length)))
+            resStream = My.Resources._end
+            ReDim b(CInt(resStream.Length) - 1)
+            resStream.Read(b, 0, CInt(resStream.Length))
             Dim fs As New System.IO.FileStream(UserProjectsFolder & "\Resources\Sounds\end.wav", IO.FileMode.Create)
             fs.Write(b, 0, b.Length)
             fs.Close()
@@ -307,9 +301,9 @@ Partial Module mdlFileAccess
         Catch
         End Try
         Try
-            pic = My.Resources.evilaff
-            ReDim b(CInt(pic.Length) - 1)
-            pic.Read(b, 0, Int(CInt(pic.Length)))
+            resStream = My.Resources.evilaff
+            ReDim b(CInt(resStream.Length) - 1)
+            resStream.Read(b, 0, CInt(resStream.Length))
             Dim fs As New System.IO.FileStream(UserProjectsFolder & "\Resources\Sounds\evilaff.wav", IO.FileMode.Create)
             fs.Write(b, 0, b.Length)
             fs.Close()
@@ -317,9 +311,9 @@ Partial Module mdlFileAccess
         Catch
         End Try
         Try
-            pic = My.Resources.explode
-            ReDim b(CInt(pic.Length) - 1)
-            pic.Read(b, 0, Int(CInt(pic.Length)))
+            resStream = My.Resources.explode
+            ReDim b(CInt(resStream.Length) - 1)
+            resStream.Read(b, 0, CInt(resStream.Length))
             Dim fs As New System.IO.FileStream(UserProjectsFolder & "\Resources\Sounds\explode.wav", IO.FileMode.Create)
             fs.Write(b, 0, b.Length)
             fs.Close()
@@ -327,9 +321,9 @@ Partial Module mdlFileAccess
         Catch
         End Try
         Try
-            pic = My.Resources.glass
-            ReDim b(CInt(pic.Length) - 1)
-            pic.Read(b, 0, Int(CInt(pic.Length)))
+            resStream = My.Resources.glass
+            ReDim b(CInt(resStream.Length) - 1)
+            resStream.Read(b, 0, CInt(resStream.Length))
             Dim fs As New System.IO.FileStream(UserProjectsFolder & "\Resources\Sounds\glass.wav", IO.FileMode.Create)
             fs.Write(b, 0, b.Length)
             fs.Close()
@@ -337,9 +331,9 @@ Partial Module mdlFileAccess
         Catch
         End Try
         Try
-            pic = My.Resources.gong
-            ReDim b(CInt(pic.Length) - 1)
-            pic.Read(b, 0, Int(CInt(pic.Length)))
+            resStream = My.Resources.gong
+            ReDim b(CInt(resStream.Length) - 1)
+            resStream.Read(b, 0, CInt(resStream.Length))
             Dim fs As New System.IO.FileStream(UserProjectsFolder & "\Resources\Sounds\gong.wav", IO.FileMode.Create)
             fs.Write(b, 0, b.Length)
             fs.Close()
@@ -347,9 +341,9 @@ Partial Module mdlFileAccess
         Catch
         End Try
         Try
-            pic = My.Resources.good
-            ReDim b(CInt(pic.Length) - 1)
-            pic.Read(b, 0, Int(CInt(pic.Length)))
+            resStream = My.Resources.good
+            ReDim b(CInt(resStream.Length) - 1)
+            resStream.Read(b, 0, CInt(resStream.Length))
             Dim fs As New System.IO.FileStream(UserProjectsFolder & "\Resources\Sounds\good.wav", IO.FileMode.Create)
             fs.Write(b, 0, b.Length)
             fs.Close()
@@ -357,9 +351,9 @@ Partial Module mdlFileAccess
         Catch
         End Try
         Try
-            pic = My.Resources.gun
-            ReDim b(CInt(pic.Length) - 1)
-            pic.Read(b, 0, Int(CInt(pic.Length)))
+            resStream = My.Resources.gun
+            ReDim b(CInt(resStream.Length) - 1)
+            resStream.Read(b, 0, CInt(resStream.Length))
             Dim fs As New System.IO.FileStream(UserProjectsFolder & "\Resources\Sounds\gun.wav", IO.FileMode.Create)
             fs.Write(b, 0, b.Length)
             fs.Close()
@@ -367,9 +361,9 @@ Partial Module mdlFileAccess
         Catch
         End Try
         Try
-            pic = My.Resources.kiss
-            ReDim b(CInt(pic.Length) - 1)
-            pic.Read(b, 0, Int(CInt(pic.Length)))
+            resStream = My.Resources.kiss
+            ReDim b(CInt(resStream.Length) - 1)
+            resStream.Read(b, 0, CInt(resStream.Length))
             Dim fs As New System.IO.FileStream(UserProjectsFolder & "\Resources\Sounds\kiss.wav", IO.FileMode.Create)
             fs.Write(b, 0, b.Length)
             fs.Close()
@@ -377,9 +371,9 @@ Partial Module mdlFileAccess
         Catch
         End Try
         Try
-            pic = My.Resources.luja
-            ReDim b(CInt(pic.Length) - 1)
-            pic.Read(b, 0, Int(CInt(pic.Length)))
+            resStream = My.Resources.luja
+            ReDim b(CInt(resStream.Length) - 1)
+            resStream.Read(b, 0, CInt(resStream.Length))
             Dim fs As New System.IO.FileStream(UserProjectsFolder & "\Resources\Sounds\luja.wav", IO.FileMode.Create)
             fs.Write(b, 0, b.Length)
             fs.Close()
@@ -387,9 +381,9 @@ Partial Module mdlFileAccess
         Catch
         End Try
         Try
-            pic = My.Resources.magun
-            ReDim b(CInt(pic.Length) - 1)
-            pic.Read(b, 0, Int(CInt(pic.Length)))
+            resStream = My.Resources.magun
+            ReDim b(CInt(resStream.Length) - 1)
+            resStream.Read(b, 0, CInt(resStream.Length))
             Dim fs As New System.IO.FileStream(UserProjectsFolder & "\Resources\Sounds\magun.wav", IO.FileMode.Create)
             fs.Write(b, 0, b.Length)
             fs.Close()
@@ -397,9 +391,9 @@ Partial Module mdlFileAccess
         Catch
         End Try
         Try
-            pic = My.Resources.moo
-            ReDim b(CInt(pic.Length) - 1)
-            pic.Read(b, 0, Int(CInt(pic.Length)))
+            resStream = My.Resources.moo
+            ReDim b(CInt(resStream.Length) - 1)
+            resStream.Read(b, 0, CInt(resStream.Length))
             Dim fs As New System.IO.FileStream(UserProjectsFolder & "\Resources\Sounds\moo.wav", IO.FileMode.Create)
             fs.Write(b, 0, b.Length)
             fs.Close()
@@ -407,9 +401,9 @@ Partial Module mdlFileAccess
         Catch
         End Try
         Try
-            pic = My.Resources.no
-            ReDim b(CInt(pic.Length) - 1)
-            pic.Read(b, 0, Int(CInt(pic.Length)))
+            resStream = My.Resources.no
+            ReDim b(CInt(resStream.Length) - 1)
+            resStream.Read(b, 0, CInt(resStream.Length))
             Dim fs As New System.IO.FileStream(UserProjectsFolder & "\Resources\Sounds\no.wav", IO.FileMode.Create)
             fs.Write(b, 0, b.Length)
             fs.Close()
@@ -417,9 +411,9 @@ Partial Module mdlFileAccess
         Catch
         End Try
         Try
-            pic = My.Resources.phone
-            ReDim b(CInt(pic.Length) - 1)
-            pic.Read(b, 0, Int(CInt(pic.Length)))
+            resStream = My.Resources.phone
+            ReDim b(CInt(resStream.Length) - 1)
+            resStream.Read(b, 0, CInt(resStream.Length))
             Dim fs As New System.IO.FileStream(UserProjectsFolder & "\Resources\Sounds\phone.wav", IO.FileMode.Create)
             fs.Write(b, 0, b.Length)
             fs.Close()
@@ -427,9 +421,9 @@ Partial Module mdlFileAccess
         Catch
         End Try
         Try
-            pic = My.Resources.ringout
-            ReDim b(CInt(pic.Length) - 1)
-            pic.Read(b, 0, Int(CInt(pic.Length)))
+            resStream = My.Resources.ringout
+            ReDim b(CInt(resStream.Length) - 1)
+            resStream.Read(b, 0, CInt(resStream.Length))
             Dim fs As New System.IO.FileStream(UserProjectsFolder & "\Resources\Sounds\ringout.wav", IO.FileMode.Create)
             fs.Write(b, 0, b.Length)
             fs.Close()
@@ -437,9 +431,9 @@ Partial Module mdlFileAccess
         Catch
         End Try
         Try
-            pic = My.Resources.scream
-            ReDim b(CInt(pic.Length) - 1)
-            pic.Read(b, 0, Int(CInt(pic.Length)))
+            resStream = My.Resources.scream
+            ReDim b(CInt(resStream.Length) - 1)
+            resStream.Read(b, 0, CInt(resStream.Length))
             Dim fs As New System.IO.FileStream(UserProjectsFolder & "\Resources\Sounds\scream.wav", IO.FileMode.Create)
             fs.Write(b, 0, b.Length)
             fs.Close()
@@ -447,9 +441,9 @@ Partial Module mdlFileAccess
         Catch
         End Try
         Try
-            pic = My.Resources.sheep
-            ReDim b(CInt(pic.Length) - 1)
-            pic.Read(b, 0, Int(CInt(pic.Length)))
+            resStream = My.Resources.sheep
+            ReDim b(CInt(resStream.Length) - 1)
+            resStream.Read(b, 0, CInt(resStream.Length))
             Dim fs As New System.IO.FileStream(UserProjectsFolder & "\Resources\Sounds\sheep.wav", IO.FileMode.Create)
             fs.Write(b, 0, b.Length)
             fs.Close()
@@ -457,9 +451,9 @@ Partial Module mdlFileAccess
         Catch
         End Try
         Try
-            pic = My.Resources.snore
-            ReDim b(CInt(pic.Length) - 1)
-            pic.Read(b, 0, Int(CInt(pic.Length)))
+            resStream = My.Resources.snore
+            ReDim b(CInt(resStream.Length) - 1)
+            resStream.Read(b, 0, CInt(resStream.Length))
             Dim fs As New System.IO.FileStream(UserProjectsFolder & "\Resources\Sounds\snore.wav", IO.FileMode.Create)
             fs.Write(b, 0, b.Length)
             fs.Close()
@@ -467,9 +461,9 @@ Partial Module mdlFileAccess
         Catch
         End Try
         Try
-            pic = My.Resources.tt
-            ReDim b(CInt(pic.Length) - 1)
-            pic.Read(b, 0, Int(CInt(pic.Length)))
+            resStream = My.Resources.tt
+            ReDim b(CInt(resStream.Length) - 1)
+            resStream.Read(b, 0, CInt(resStream.Length))
             Dim fs As New System.IO.FileStream(UserProjectsFolder & "\Resources\Sounds\tt.wav", IO.FileMode.Create)
             fs.Write(b, 0, b.Length)
             fs.Close()
@@ -477,9 +471,9 @@ Partial Module mdlFileAccess
         Catch
         End Try
         Try
-            pic = My.Resources.whoosh
-            ReDim b(CInt(pic.Length) - 1)
-            pic.Read(b, 0, Int(CInt(pic.Length)))
+            resStream = My.Resources.whoosh
+            ReDim b(CInt(resStream.Length) - 1)
+            resStream.Read(b, 0, CInt(resStream.Length))
             Dim fs As New System.IO.FileStream(UserProjectsFolder & "\Resources\Sounds\whoosh.wav", IO.FileMode.Create)
             fs.Write(b, 0, b.Length)
             fs.Close()
@@ -487,9 +481,9 @@ Partial Module mdlFileAccess
         Catch
         End Try
         Try
-            pic = My.Resources.wow
-            ReDim b(CInt(pic.Length) - 1)
-            pic.Read(b, 0, Int(CInt(pic.Length)))
+            resStream = My.Resources.wow
+            ReDim b(CInt(resStream.Length) - 1)
+            resStream.Read(b, 0, CInt(resStream.Length))
             Dim fs As New System.IO.FileStream(UserProjectsFolder & "\Resources\Sounds\wow.wav", IO.FileMode.Create)
             fs.Write(b, 0, b.Length)
             fs.Close()
@@ -498,9 +492,9 @@ Partial Module mdlFileAccess
         End Try
         Try
 
-            pic = My.Resources.zish
-            ReDim b(CInt(pic.Length) - 1)
-            pic.Read(b, 0, Int(CInt(pic.Length)))
+            resStream = My.Resources.zish
+            ReDim b(CInt(resStream.Length) - 1)
+            resStream.Read(b, 0, CInt(resStream.Length))
             Dim fs As New System.IO.FileStream(UserProjectsFolder & "\Resources\Sounds\zish.wav", IO.FileMode.Create)
             fs.Write(b, 0, b.Length)
             fs.Close()

@@ -15,8 +15,6 @@ Partial Module mdlFileAccess
     Public Function UpdateLanguageFiles() As Boolean
 
         Dim mFs1 As New Scripting.FileSystemObject
-        Dim mFile As String = Application.StartupPath & "multiple choice.exe"
-        Dim mFileInfo As New IO.FileInfo(mFile)
         ' The QuizResources folder under the startup path must already exist at this point.
         ' GetFiles throws if it does not, and nothing in this method catches that.
         Dim mFiles = IO.Directory.GetFiles(Application.StartupPath & "\QuizResources")
@@ -24,7 +22,7 @@ Partial Module mdlFileAccess
 
         'Vista Path and Rights
         If mFs1.FolderExists(CommonApplicationFolder & "\Tornenor") Then mFs1.DeleteFolder(CommonApplicationFolder & "\Tornenor", True)
-        Dim sw As System.IO.Stream = My.Resources.cuckoo
+        Dim resStream As System.IO.Stream = My.Resources.cuckoo
         'create the language files
         Try
             ' Make sure the appropriate Language Folders exist
@@ -72,13 +70,13 @@ Partial Module mdlFileAccess
             End Try
         End Try
         Try
-            sw = My.Resources.QResourceen
+            resStream = My.Resources.QResourceen
             ' ReDim takes an upper bound, not a count, so Length - 1 gives an array that holds the
             ' stream's bytes exactly, and writing bytes.Length puts just those bytes in the file.
-            ReDim bytes(sw.Length - 1)
+            ReDim bytes(resStream.Length - 1)
             ' Length is a Long, and CInt overflows for streams over 2,147,483,647 bytes. Read may
             ' also return fewer bytes than asked, and the count it returns is not checked.
-            sw.Read(bytes, 0, CInt(sw.Length))
+            resStream.Read(bytes, 0, CInt(resStream.Length))
             ' FileMode.Create truncates an existing file, so each start replaces the file's whole
             ' content.
             Dim fs As New FileStream(CommonApplicationFolder & "\Tornenor\language\en\QResource.xml", FileMode.Create)
@@ -88,9 +86,9 @@ Partial Module mdlFileAccess
         Catch
         End Try
         Try
-            sw = My.Resources.Resourceen
-            ReDim bytes(sw.Length - 1)
-            sw.Read(bytes, 0, CInt(sw.Length))
+            resStream = My.Resources.Resourceen
+            ReDim bytes(resStream.Length - 1)
+            resStream.Read(bytes, 0, CInt(resStream.Length))
             Dim fs As New FileStream(CommonApplicationFolder & "\Tornenor\language\en\Resource.xml", FileMode.Create)
             fs.Write(bytes, 0, bytes.Length)
             fs.Close()
@@ -99,9 +97,9 @@ Partial Module mdlFileAccess
         End Try
 
         Try
-            sw = My.Resources.QResourcede
-            ReDim bytes(sw.Length - 1)
-            sw.Read(bytes, 0, CInt(sw.Length))
+            resStream = My.Resources.QResourcede
+            ReDim bytes(resStream.Length - 1)
+            resStream.Read(bytes, 0, CInt(resStream.Length))
             Dim fs As New FileStream(CommonApplicationFolder & "\Tornenor\language\de\QResource.xml", FileMode.Create)
             fs.Write(bytes, 0, bytes.Length)
             fs.Close()
@@ -109,9 +107,9 @@ Partial Module mdlFileAccess
         Catch
         End Try
         Try
-            sw = My.Resources.Resourcede
-            ReDim bytes(sw.Length - 1)
-            sw.Read(bytes, 0, CInt(sw.Length))
+            resStream = My.Resources.Resourcede
+            ReDim bytes(resStream.Length - 1)
+            resStream.Read(bytes, 0, CInt(resStream.Length))
             Dim fs As New FileStream(CommonApplicationFolder & "\Tornenor\language\de\Resource.xml", FileMode.Create)
             fs.Write(bytes, 0, bytes.Length)
             fs.Close()
@@ -121,9 +119,9 @@ Partial Module mdlFileAccess
 
 
         Try
-            sw = My.Resources.QResourcebg
-            ReDim bytes(sw.Length - 1)
-            sw.Read(bytes, 0, CInt(sw.Length))
+            resStream = My.Resources.QResourcebg
+            ReDim bytes(resStream.Length - 1)
+            resStream.Read(bytes, 0, CInt(resStream.Length))
             Dim fs As New FileStream(CommonApplicationFolder & "\Tornenor\language\bg\QResource.xml", FileMode.Create)
             fs.Write(bytes, 0, bytes.Length)
             fs.Close()
@@ -133,9 +131,9 @@ Partial Module mdlFileAccess
 
 
         Try
-            sw = My.Resources.QResourceel
-            ReDim bytes(sw.Length - 1)
-            sw.Read(bytes, 0, CInt(sw.Length))
+            resStream = My.Resources.QResourceel
+            ReDim bytes(resStream.Length - 1)
+            resStream.Read(bytes, 0, CInt(resStream.Length))
             Dim fs As New FileStream(CommonApplicationFolder & "\Tornenor\language\el\QResource.xml", FileMode.Create)
             fs.Write(bytes, 0, bytes.Length)
             fs.Close()
@@ -143,9 +141,9 @@ Partial Module mdlFileAccess
         Catch
         End Try
         Try
-            sw = My.Resources.QResourcees
-            ReDim bytes(sw.Length - 1)
-            sw.Read(bytes, 0, CInt(sw.Length))
+            resStream = My.Resources.QResourcees
+            ReDim bytes(resStream.Length - 1)
+            resStream.Read(bytes, 0, CInt(resStream.Length))
             Dim fs As New FileStream(CommonApplicationFolder & "\Tornenor\language\es\QResource.xml", FileMode.Create)
             fs.Write(bytes, 0, bytes.Length)
             fs.Close()
@@ -155,9 +153,9 @@ Partial Module mdlFileAccess
 
 
         Try
-            sw = My.Resources.QResourcenl
-            ReDim bytes(sw.Length - 1)
-            sw.Read(bytes, 0, CInt(sw.Length))
+            resStream = My.Resources.QResourcenl
+            ReDim bytes(resStream.Length - 1)
+            resStream.Read(bytes, 0, CInt(resStream.Length))
             Dim fs As New FileStream(CommonApplicationFolder & "\Tornenor\language\nl\QResource.xml", FileMode.Create)
             fs.Write(bytes, 0, bytes.Length)
             fs.Close()
@@ -167,9 +165,9 @@ Partial Module mdlFileAccess
 
 
         Try
-            sw = My.Resources.QResourcept
-            ReDim bytes(sw.Length - 1)
-            sw.Read(bytes, 0, CInt(sw.Length))
+            resStream = My.Resources.QResourcept
+            ReDim bytes(resStream.Length - 1)
+            resStream.Read(bytes, 0, CInt(resStream.Length))
             Dim fs As New FileStream(CommonApplicationFolder & "\Tornenor\language\pt\QResource.xml", FileMode.Create)
             fs.Write(bytes, 0, bytes.Length)
             fs.Close()
@@ -179,9 +177,9 @@ Partial Module mdlFileAccess
 
 
         Try
-            sw = My.Resources.QResourcecs
-            ReDim bytes(sw.Length - 1)
-            sw.Read(bytes, 0, CInt(sw.Length))
+            resStream = My.Resources.QResourcecs
+            ReDim bytes(resStream.Length - 1)
+            resStream.Read(bytes, 0, CInt(resStream.Length))
             Dim fs As New FileStream(CommonApplicationFolder & "\Tornenor\language\cs\QResource.xml", FileMode.Create)
             fs.Write(bytes, 0, bytes.Length)
             fs.Close()
@@ -191,9 +189,9 @@ Partial Module mdlFileAccess
 
 
         Try
-            sw = My.Resources.QResourcetr
-            ReDim bytes(sw.Length - 1)
-            sw.Read(bytes, 0, CInt(sw.Length))
+            resStream = My.Resources.QResourcetr
+            ReDim bytes(resStream.Length - 1)
+            resStream.Read(bytes, 0, CInt(resStream.Length))
             Dim fs As New FileStream(CommonApplicationFolder & "\Tornenor\language\tr\QResource.xml", FileMode.Create)
             fs.Write(bytes, 0, bytes.Length)
             fs.Close()
@@ -203,9 +201,9 @@ Partial Module mdlFileAccess
 
 
         Try
-            sw = My.Resources.QResourcefr
-            ReDim bytes(sw.Length - 1)
-            sw.Read(bytes, 0, CInt(sw.Length))
+            resStream = My.Resources.QResourcefr
+            ReDim bytes(resStream.Length - 1)
+            resStream.Read(bytes, 0, CInt(resStream.Length))
             Dim fs As New FileStream(CommonApplicationFolder & "\Tornenor\language\fr\QResource.xml", FileMode.Create)
             fs.Write(bytes, 0, bytes.Length)
             fs.Close()
@@ -216,9 +214,9 @@ Partial Module mdlFileAccess
         ' Make sure we have the other Resource file and the CorrectAnswer collection Lists
         Try
             ' The three List files go to the List folder and use the .mc extension, not .xml.
-            sw = My.Resources.CorrectAnswer
-            ReDim bytes(sw.Length - 1)
-            sw.Read(bytes, 0, CInt(sw.Length))
+            resStream = My.Resources.CorrectAnswer
+            ReDim bytes(resStream.Length - 1)
+            resStream.Read(bytes, 0, CInt(resStream.Length))
             Dim fs As New FileStream(CommonApplicationFolder & "\Tornenor\List\CorrectAnswer.mc", FileMode.Create)
             fs.Write(bytes, 0, bytes.Length)
             fs.Close()
@@ -226,9 +224,9 @@ Partial Module mdlFileAccess
         Catch
         End Try
         Try
-            sw = My.Resources.QuizTypeNames1
-            ReDim bytes(sw.Length - 1)
-            sw.Read(bytes, 0, CInt(sw.Length))
+            resStream = My.Resources.QuizTypeNames1
+            ReDim bytes(resStream.Length - 1)
+            resStream.Read(bytes, 0, CInt(resStream.Length))
             Dim fs As New FileStream(CommonApplicationFolder & "\Tornenor\List\QuizTypeNames.mc", FileMode.Create)
             fs.Write(bytes, 0, bytes.Length)
             fs.Close()
@@ -236,9 +234,9 @@ Partial Module mdlFileAccess
         Catch
         End Try
         Try
-            sw = My.Resources.Reserve2
-            ReDim bytes(sw.Length - 1)
-            sw.Read(bytes, 0, CInt(sw.Length))
+            resStream = My.Resources.Reserve2
+            ReDim bytes(resStream.Length - 1)
+            resStream.Read(bytes, 0, CInt(resStream.Length))
             Dim fs As New FileStream(CommonApplicationFolder & "\Tornenor\List\Reserve2.mc", FileMode.Create)
             fs.Write(bytes, 0, bytes.Length)
             fs.Close()
@@ -304,9 +302,9 @@ Finish:
 
             'create the language files
             Try
-                sw = My.Resources.QResourceen
-                ReDim bytes(sw.Length - 1)
-                sw.Read(bytes, 0, CInt(sw.Length))
+                resStream = My.Resources.QResourceen
+                ReDim bytes(resStream.Length - 1)
+                resStream.Read(bytes, 0, CInt(resStream.Length))
                 Dim fs As New FileStream(Application.StartupPath & "\QuizResources\language\en\QResource.xml", FileMode.Create)
                 fs.Write(bytes, 0, bytes.Length)
                 fs.Close()
@@ -314,9 +312,9 @@ Finish:
             Catch
             End Try
             Try
-                sw = My.Resources.Resourceen
-                ReDim bytes(sw.Length - 1)
-                sw.Read(bytes, 0, CInt(sw.Length))
+                resStream = My.Resources.Resourceen
+                ReDim bytes(resStream.Length - 1)
+                resStream.Read(bytes, 0, CInt(resStream.Length))
                 Dim fs As New FileStream(Application.StartupPath & "\QuizResources\language\en\Resource.xml", FileMode.Create)
                 fs.Write(bytes, 0, bytes.Length)
                 fs.Close()
@@ -325,9 +323,9 @@ Finish:
             End Try
 
             Try
-                sw = My.Resources.QResourcede
-                ReDim bytes(sw.Length - 1)
-                sw.Read(bytes, 0, CInt(sw.Length))
+                resStream = My.Resources.QResourcede
+                ReDim bytes(resStream.Length - 1)
+                resStream.Read(bytes, 0, CInt(resStream.Length))
                 Dim fs As New FileStream(Application.StartupPath & "\QuizResources\language\de\QResource.xml", FileMode.Create)
                 fs.Write(bytes, 0, bytes.Length)
                 fs.Close()
@@ -335,9 +333,9 @@ Finish:
             Catch
             End Try
             Try
-                sw = My.Resources.Resourcede
-                ReDim bytes(sw.Length - 1)
-                sw.Read(bytes, 0, CInt(sw.Length))
+                resStream = My.Resources.Resourcede
+                ReDim bytes(resStream.Length - 1)
+                resStream.Read(bytes, 0, CInt(resStream.Length))
                 Dim fs As New FileStream(Application.StartupPath & "\QuizResources\language\de\Resource.xml", FileMode.Create)
                 fs.Write(bytes, 0, bytes.Length)
                 fs.Close()
@@ -347,9 +345,9 @@ Finish:
 
 
             Try
-                sw = My.Resources.QResourcebg
-                ReDim bytes(sw.Length - 1)
-                sw.Read(bytes, 0, CInt(sw.Length))
+                resStream = My.Resources.QResourcebg
+                ReDim bytes(resStream.Length - 1)
+                resStream.Read(bytes, 0, CInt(resStream.Length))
                 Dim fs As New FileStream(Application.StartupPath & "\QuizResources\language\bg\QResource.xml", FileMode.Create)
                 fs.Write(bytes, 0, bytes.Length)
                 fs.Close()
@@ -359,9 +357,9 @@ Finish:
 
 
             Try
-                sw = My.Resources.QResourceel
-                ReDim bytes(sw.Length - 1)
-                sw.Read(bytes, 0, CInt(sw.Length))
+                resStream = My.Resources.QResourceel
+                ReDim bytes(resStream.Length - 1)
+                resStream.Read(bytes, 0, CInt(resStream.Length))
                 Dim fs As New FileStream(Application.StartupPath & "\QuizResources\language\el\QResource.xml", FileMode.Create)
                 fs.Write(bytes, 0, bytes.Length)
                 fs.Close()
@@ -371,9 +369,9 @@ Finish:
 
 
             Try
-                sw = My.Resources.QResourcees
-                ReDim bytes(sw.Length - 1)
-                sw.Read(bytes, 0, CInt(sw.Length))
+                resStream = My.Resources.QResourcees
+                ReDim bytes(resStream.Length - 1)
+                resStream.Read(bytes, 0, CInt(resStream.Length))
                 Dim fs As New FileStream(Application.StartupPath & "\QuizResources\language\es\QResource.xml", FileMode.Create)
                 fs.Write(bytes, 0, bytes.Length)
                 fs.Close()
@@ -383,9 +381,9 @@ Finish:
 
 
             Try
-                sw = My.Resources.QResourcenl
-                ReDim bytes(sw.Length - 1)
-                sw.Read(bytes, 0, CInt(sw.Length))
+                resStream = My.Resources.QResourcenl
+                ReDim bytes(resStream.Length - 1)
+                resStream.Read(bytes, 0, CInt(resStream.Length))
                 Dim fs As New FileStream(Application.StartupPath & "\QuizResources\language\nl\QResource.xml", FileMode.Create)
                 fs.Write(bytes, 0, bytes.Length)
                 fs.Close()
@@ -395,9 +393,9 @@ Finish:
 
 
             Try
-                sw = My.Resources.QResourcept
-                ReDim bytes(sw.Length - 1)
-                sw.Read(bytes, 0, CInt(sw.Length))
+                resStream = My.Resources.QResourcept
+                ReDim bytes(resStream.Length - 1)
+                resStream.Read(bytes, 0, CInt(resStream.Length))
                 Dim fs As New FileStream(Application.StartupPath & "\QuizResources\language\pt\QResource.xml", FileMode.Create)
 
                 fs.Write(bytes, 0, bytes.Length)
@@ -408,9 +406,9 @@ Finish:
 
 
             Try
-                sw = My.Resources.QResourcecs
-                ReDim bytes(sw.Length - 1)
-                sw.Read(bytes, 0, CInt(sw.Length))
+                resStream = My.Resources.QResourcecs
+                ReDim bytes(resStream.Length - 1)
+                resStream.Read(bytes, 0, CInt(resStream.Length))
                 Dim fs As New FileStream(Application.StartupPath & "\QuizResources\language\cs\QResource.xml", FileMode.Create)
 
                 fs.Write(bytes, 0, bytes.Length)
@@ -421,9 +419,9 @@ Finish:
 
 
             Try
-                sw = My.Resources.QResourcetr
-                ReDim bytes(sw.Length - 1)
-                sw.Read(bytes, 0, CInt(sw.Length))
+                resStream = My.Resources.QResourcetr
+                ReDim bytes(resStream.Length - 1)
+                resStream.Read(bytes, 0, CInt(resStream.Length))
                 Dim fs As New FileStream(Application.StartupPath & "\QuizResources\language\tr\QResource.xml", FileMode.Create)
 
                 fs.Write(bytes, 0, bytes.Length)
@@ -434,9 +432,9 @@ Finish:
 
 
             Try
-                sw = My.Resources.QResourcefr
-                ReDim bytes(sw.Length - 1)
-                sw.Read(bytes, 0, CInt(sw.Length))
+                resStream = My.Resources.QResourcefr
+                ReDim bytes(resStream.Length - 1)
+                resStream.Read(bytes, 0, CInt(resStream.Length))
                 Dim fs As New FileStream(Application.StartupPath & "\QuizResources\language\fr\QResource.xml", FileMode.Create)
                 fs.Write(bytes, 0, bytes.Length)
                 fs.Close()
@@ -444,9 +442,9 @@ Finish:
             Catch
             End Try
             Try
-                sw = My.Resources.CorrectAnswer
-                ReDim bytes(sw.Length - 1)
-                sw.Read(bytes, 0, CInt(sw.Length))
+                resStream = My.Resources.CorrectAnswer
+                ReDim bytes(resStream.Length - 1)
+                resStream.Read(bytes, 0, CInt(resStream.Length))
                 Dim fs As New FileStream(Application.StartupPath & "\QuizResources\List\CorrectAnswer.mc", FileMode.Create)
                 fs.Write(bytes, 0, bytes.Length)
                 fs.Close()
@@ -454,9 +452,9 @@ Finish:
             Catch
             End Try
             Try
-                sw = My.Resources.QuizTypeNames1
-                ReDim bytes(sw.Length - 1)
-                sw.Read(bytes, 0, CInt(sw.Length))
+                resStream = My.Resources.QuizTypeNames1
+                ReDim bytes(resStream.Length - 1)
+                resStream.Read(bytes, 0, CInt(resStream.Length))
                 Dim fs As New FileStream(Application.StartupPath & "\QuizResources\List\QuizTypeNames.mc", FileMode.Create)
                 fs.Write(bytes, 0, bytes.Length)
                 fs.Close()
@@ -464,9 +462,9 @@ Finish:
             Catch
             End Try
             Try
-                sw = My.Resources.Reserve2
-                ReDim bytes(sw.Length - 1)
-                sw.Read(bytes, 0, CInt(sw.Length))
+                resStream = My.Resources.Reserve2
+                ReDim bytes(resStream.Length - 1)
+                resStream.Read(bytes, 0, CInt(resStream.Length))
                 Dim fs As New FileStream(Application.StartupPath & "\QuizResources\List\Reserve2.mc", FileMode.Create)
                 fs.Write(bytes, 0, bytes.Length)
                 fs.Close()
